@@ -1,0 +1,13 @@
+using System.CodeDom.Compiler;
+using System.ComponentModel;
+using System.Diagnostics;
+using Microsoft.VisualBasic.ApplicationServices;
+
+namespace foldrs.My {
+    [EditorBrowsable(EditorBrowsableState.Never), GeneratedCode("MyTemplate", "8.0.0.0")]
+    internal class MyApplication : ApplicationBase {
+        [DebuggerNonUserCode()]
+        public MyApplication() {
+        }
+    }
+}
