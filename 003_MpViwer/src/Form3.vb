@@ -21,6 +21,8 @@ Public Class Form3
     Dim finished As Boolean = True
     Dim lastmap As Integer
     Dim lastlabel As String
+    Delegate Sub DownloadCompleteSafe(ByVal cancelled As Boolean)
+    Delegate Sub ChangeTextsSafe(ByVal length As Long, ByVal position As Integer, ByVal percent As Integer, ByVal speed As Double)
 
     'Sub to display the weather maps
     Public Sub ViewMaps(Optional ByVal filepath As String = "nopath", Optional ByVal mappath As String = "nopath")

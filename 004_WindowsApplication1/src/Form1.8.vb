@@ -382,7 +382,7 @@ Partial Public Class Form1
         ' Blocked while an update is running, as well as for users without allok.
         If timer = True Then Exit Sub
         If allok = True Then
-            Dim _sitesViewer As New SitViw.Form4
+            Dim _sitesViewer As New SiteViewer.Form4
             _sitesViewer.ViewSites(fullpath, programpath)
         Else : MessageBox.Show("This facility is available to registered users", "Not registered", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -540,7 +540,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub HelpToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem1.Click
-        Dim _help As New hlp.Form10
+        Dim _help As New HelpViewer.Form10
         _help.help(programpath)
     End Sub
 
