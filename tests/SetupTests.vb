@@ -68,6 +68,7 @@ Public Class SetupTests
         Control(Of Button)(finder, "Button3").PerformClick()
         Dim saved As String = "KBOS;BOSTON, LOGAN INTERNATIONAL AIRPORT, MA, United States|KNYC;NEW YORK CITY, CENTRAL PARK, NY, United States"
         Assert.Equal(saved, Store.getdata(160000, DataFile))
+        Assert.Equal(saved.Split("|"c), MenuItem(main.MainMenuStrip, "Station:").DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text))
 
         main.Dispose()
         ' The first start wrote the first-use date; the second tells the days of the trial.
