@@ -74,6 +74,20 @@ Public Class SetupTests
         ' The first start wrote the first-use date; the second tells the days of the trial.
         Dismissing(Sub() main = StartMain())
         Assert.Equal(saved.Split("|"c), MenuItem(main.MainMenuStrip, "Station:").DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text))
+
+        ' Save with every station removed: no station, and the program runs on.
+        Choose(main, "Setup", "Stations Finder")
+        finder = OpenForm(Of fndstatn.FindStations)()
+        Dim chosen As ListBox = Control(Of ListBox)(finder, "ListBox2")
+        Do While chosen.Items.Count > 0
+            chosen.SelectedIndex = 0
+            Control(Of Button)(finder, "Button2").PerformClick()
+        Loop
+        Control(Of Button)(finder, "Button3").PerformClick()
+        Assert.Equal("", Store.getdata(160000, DataFile))
+        Assert.Empty(MenuItem(main.MainMenuStrip, "Station:").DropDownItems)
+        Assert.Null(OpenForm(Of fndstatn.FindStations)())
+        Assert.Same(main, OpenForm(Of WindowsApplication1.Form1)())
     End Sub
 
     <Fact>
