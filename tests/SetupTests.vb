@@ -34,6 +34,16 @@ Public Class SetupTests
         For Each entry In entries
             Assert.Equal(entry.Value, Control(Of TextBox)(urls, entry.Key).Text)
         Next
+
+        ' The trend address alone loads back into its own box, and with both cleared the form loads.
+        For Each cleared As String In {"TextBox27", "TextBox28"}
+            Control(Of TextBox)(urls, cleared).Text = ""
+            Control(Of Button)(urls, "Button1").PerformClick()
+            Choose(main, "Setup", "Urls")
+            urls = OpenForm(Of Urls.Form5)()
+            Assert.Equal("", Control(Of TextBox)(urls, "TextBox27").Text)
+            Assert.Equal(If(cleared = "TextBox27", entries("TextBox28"), ""), Control(Of TextBox)(urls, "TextBox28").Text)
+        Next
     End Sub
 
     <Fact>

@@ -135,8 +135,9 @@ Public Class Form5
         temp = New String(1) {}
         temp = Split(readdata, fieldseparator)
         TextBox27.Text = temp(0).Trim
-        ' Needs at least one "|" in the stored text, which Save writes after each filled box.
-        TextBox28.Text = temp(1).Trim
+        ' With both boxes saved empty, or nothing stored yet, there is no "|" and the second box
+        ' stays empty.
+        If UBound(temp) > 0 Then TextBox28.Text = temp(1).Trim
 
 
     End Sub
@@ -224,9 +225,10 @@ Public Class Form5
         End If
         save.placedata(80000, sitedata, fullpath)
         present = ""
-        ' If only the second box is filled, its text is saved first and loads back into TextBox27
-        ' next time.
+        ' An empty first box still writes its "|" when the second is filled, so that text loads
+        ' back into TextBox28 next time.
         If TextBox27.Text = Nothing Then
+            If TextBox28.Text <> Nothing Then present = "|"
         Else
             present = TextBox27.Text + "|"
         End If
