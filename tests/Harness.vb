@@ -146,7 +146,7 @@ Public MustInherit Class WindowTest
 End Class
 
 ''' <summary>
-''' Serves the given files over HTTP on 127.0.0.1 until disposed.
+''' Serves the given files over HTTP on 127.0.0.1 until disposed; chunked, with no content length.
 ''' </summary>
 Public Class WebServer
     Implements IDisposable
@@ -154,7 +154,7 @@ Public Class WebServer
     Public ReadOnly Address As String
     Private ReadOnly listener As New HttpListener
 
-    Public Sub New(ByVal files As Dictionary(Of String, Byte()))
+    Public Sub New(ByVal files As Dictionary(Of String, Byte()), Optional ByVal chunked As Boolean = False)
         Dim probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
         probe.Start()
         Address = "http://127.0.0.1:" & CType(probe.LocalEndpoint, IPEndPoint).Port
@@ -168,7 +168,7 @@ Public Class WebServer
                         Dim context As HttpListenerContext = listener.GetContext()
                         Dim body As Byte() = Nothing
                         If files.TryGetValue(context.Request.Url.AbsolutePath, body) Then
-                            context.Response.ContentLength64 = body.Length
+                            If chunked Then context.Response.SendChunked = True Else context.Response.ContentLength64 = body.Length
                             context.Response.OutputStream.Write(body, 0, body.Length)
                         Else
                             context.Response.StatusCode = 404

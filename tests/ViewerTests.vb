@@ -40,9 +40,35 @@ Public Class ViewerTests
             Choose(main, "Maps")
             Dim viewer As MpViwer.Form3 = OpenForm(Of MpViwer.Form3)()
             Assert.Equal({"Radar", "Surface"}, Listed(viewer, "Map:"))
-            Choose(viewer, "Update")
+            ' Clicks while the download runs are let go.
+            For Each menu As String In {"Update", "Update", "Update all"}
+                MenuItem(viewer.MainMenuStrip, menu).PerformClick()
+            Next
             Dim worker As ComponentModel.BackgroundWorker = CType(Member(viewer, "BackgroundWorker1"), ComponentModel.BackgroundWorker)
             Pump(Function() Not worker.IsBusy)
+            Assert.Equal(image, File.ReadAllBytes(MapsPath & "radar.png"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MapsUpdateAllStopsAtAFailedMapAndUpdateKeepsTheViewedOne()
+        Dim image() As Byte = File.ReadAllBytes(ProgramPath & "/shipped.jpg").Take(5000).ToArray()
+        ' Served with no content length; surface.png is missing.
+        Using server As New WebServer(New Dictionary(Of String, Byte()) From {{"/maps/radar.png", image}}, True)
+            Dim main As WindowsApplication1.Form1 = Start()
+            Store.placedata(20000, server.Address & "/maps/radar.png;Radar|" & server.Address & "/maps/surface.png;Surface|", DataFile)
+            Choose(main, "Maps")
+            Dim viewer As MpViwer.Form3 = OpenForm(Of MpViwer.Form3)()
+            Dim worker As ComponentModel.BackgroundWorker = CType(Member(viewer, "BackgroundWorker1"), ComponentModel.BackgroundWorker)
+            Dim run = Function(menu As String) Dismissing(
+                Sub()
+                    Choose(viewer, menu)
+                    Pump(Function() Not worker.IsBusy)
+                End Sub)
+            Assert.Contains("Download aborted", run("Update all"))
+            Assert.Equal(image, File.ReadAllBytes(MapsPath & "radar.png"))
+            File.Delete(MapsPath & "radar.png")
+            Assert.Empty(run("Update"))
             Assert.Equal(image, File.ReadAllBytes(MapsPath & "radar.png"))
         End Using
     End Sub

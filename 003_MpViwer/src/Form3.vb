@@ -165,7 +165,7 @@ Public Class Form3
             fil = mapspath & fil
             Dim flExists As Boolean = File.Exists(fil)
             If flExists = True Then
-                If Mid(fil, Len(fil) - Len("html"), Len("html")) = "html" Then
+                If Mid(fil, Len(fil) + 1 - Len("html"), Len("html")) = "html" Then
                     page = "<html>" & vbCrLf _
                           & "<head>" & vbCrLf _
                           & "<title>" & mapName(mapindex) & "</title>" & vbCrLf _
@@ -218,6 +218,8 @@ Public Class Form3
 
     End Sub
     Private Sub UpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateToolStripMenuItem.Click
+        ' A click while a download runs is let go.
+        If BackgroundWorker1.IsBusy Then Exit Sub
         If NumberMaps > 0 Then
             Application.DoEvents()
             getall = False
@@ -231,6 +233,7 @@ Public Class Form3
         End If
     End Sub
     Private Sub UpdateAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateAllToolStripMenuItem.Click
+        If BackgroundWorker1.IsBusy Then Exit Sub
         If NumberMaps > 0 Then
             Application.DoEvents()
             lastmap = presentmap
@@ -257,7 +260,8 @@ Public Class Form3
             If selection = mapName(i) Then
                 mapSelected = mapaddress(i)
                 mapindex = i
-                presentmap = i
+                ' A running download keeps its own map; it returns to this one when it ends.
+                If Not BackgroundWorker1.IsBusy Then presentmap = i
                 lastmap = i
                 Exit For
             End If
@@ -317,8 +321,8 @@ Public Class Form3
             ' finished stays False during update-all so the panel stays up between maps.
             finished = False
             Label1.Text = "Connecting"
-            ' The worker must be idle here, since RunWorkerAsync throws while a run is still in
-            ' progress.
+            ' The worker is idle here: the Update handlers return while a run is in progress,
+            ' since RunWorkerAsync would throw.
             BackgroundWorker1.RunWorkerAsync()
         End If
     End Sub
@@ -329,7 +333,7 @@ Public Class Form3
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
 
-        btnCancel.Enabled = True
+        Invoke(New MethodInvoker(Sub() btnCancel.Enabled = True))
         Dim asyncDownload As DownloadCompleteSafe = New DownloadCompleteSafe(AddressOf DownloadComplete)
         Dim forceAbortCall As DownloadCompleteSafe
 
@@ -358,7 +362,9 @@ Public Class Form3
                 MessageBox.Show("An error occurred while downloading file. File to get: " + fileToGet + vbNewLine + "Possibe causes:" + vbNewLine + "1) File doesn't exist" + vbNewLine + "2) Remote server error", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 ' A failed request ends the whole run, and the remaining maps of an update-all are
-                ' not tried.
+                ' not tried. As after a cancel, DownloadComplete then hides the panel, clears getall
+                ' and returns to the map the user was viewing.
+                finished = True
                 Invoke(asyncDownload, New Object() {True})
 
                 Return
@@ -381,44 +387,48 @@ Public Class Form3
             Dim readCount As Integer = 0
 
             'Do the actual reading, loops until all bytes are read.
-            Do
-                ' Cancellation is only seen between 4096-byte reads, so a Read that blocks delays
-                ' it.
-                If BackgroundWorker1.CancellationPending Then
-                    Exit Do
-                End If
-                watch.Start()
-                Dim buffer(4095) As Byte  '4096 = bufferSize.
+            Try
+                Do
+                    ' Cancellation is only seen between 4096-byte reads, so a Read that blocks delays
+                    ' it.
+                    If BackgroundWorker1.CancellationPending Then
+                        Exit Do
+                    End If
+                    watch.Start()
+                    Dim buffer(4095) As Byte  '4096 = bufferSize.
 
-                bytesread = response.GetResponseStream.Read(buffer, 0, 4096)
-                ' nRead is a field and adds up across chunks. DownloadComplete resets it to 0, so
-                ' each map's percentage starts again from zero.
-                nRead += bytesread
+                    bytesread = response.GetResponseStream.Read(buffer, 0, 4096)
+                    ' nRead is a field and adds up across chunks. DownloadComplete resets it to 0, so
+                    ' each map's percentage starts again from zero.
+                    nRead += bytesread
 
-                ' For example, 8192 of 20480 bytes gives 40. The value must stay within 0 to 100,
-                ' the bar's default range.
-                Dim percent As Int16 = nRead * 100 / fileLength
-                Invoke(changeTextsCall, New Object() {fileLength, nRead, percent, speed})
+                    ' For example, 8192 of 20480 bytes gives 40. The value must stay within 0 to 100,
+                    ' the bar's default range, so with no length from the server it stays 0.
+                    Dim percent As Int16 = 0
+                    If fileLength > 0 Then percent = nRead * 100 / fileLength
+                    Invoke(changeTextsCall, New Object() {fileLength, nRead, percent, speed})
 
-                ' Read returns 0 at the end of the stream. Progress is reported before leaving so
-                ' the bar reaches the final value.
-                If bytesread = 0 Then Exit Do
+                    ' Read returns 0 at the end of the stream. Progress is reported before leaving so
+                    ' the bar reaches the final value.
+                    If bytesread = 0 Then Exit Do
 
-                streamToWriteTo.Write(buffer, 0, bytesread)
-                watch.Stop()
-                readCount += 1
-                If readCount >= 5 Then
-                    ' Speed assumes each of the five reads filled the whole buffer. Five reads in
-                    ' 250 ms give 20480 / 0.25 = 81920 bytes per second.
-                    speed = 5 * 4096 / (watch.ElapsedMilliseconds / 1000.0)
-                    watch.Reset()
-                    readCount = 0
-                End If
-            Loop
-
-            ' Both streams are closed before the delete below so the file is not held open.
-            response.GetResponseStream.Close()
-            streamToWriteTo.Close()
+                    streamToWriteTo.Write(buffer, 0, bytesread)
+                    watch.Stop()
+                    readCount += 1
+                    If readCount >= 5 Then
+                        ' Speed assumes each of the five reads filled the whole buffer. Five reads in
+                        ' 250 ms give 20480 / 0.25 = 81920 bytes per second.
+                        speed = 5 * 4096 / (watch.ElapsedMilliseconds / 1000.0)
+                        watch.Reset()
+                        readCount = 0
+                    End If
+                Loop
+            Finally
+                ' Both streams are closed before the delete below so the file is not held open, also
+                ' when a read or write throws.
+                response.GetResponseStream.Close()
+                streamToWriteTo.Close()
+            End Try
             If BackgroundWorker1.CancellationPending Then
                 File.Delete(whereToSave)
                 Invoke(asyncDownload, New Object() {True})
@@ -486,7 +496,7 @@ Public Class Form3
             Dim fil As String = mapaddress(presentmap).Substring(mapaddress(presentmap).LastIndexOf("/") + 1)
             fil = mapspath & fil
             whereToSave = fil
-            If Mid(whereToSave, Len(whereToSave) - Len("html"), Len("html")) = "html" Then
+            If Mid(whereToSave, Len(whereToSave) + 1 - Len("html"), Len("html")) = "html" Then
                 Dim page1 As String
                 page1 = "<html>" & vbCrLf _
                       & "<head>" & vbCrLf _
