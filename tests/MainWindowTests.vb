@@ -80,8 +80,11 @@ Public Class MainWindowTests
         Dim records() As String = File.ReadAllLines(StationsPath & "KNYCtrend.txt")(1).Split("#"c)
         Array.Reverse(records)
         records(0) = records(0).Replace(":NW 12:", ":Calm:")
+        ' Hour 22 first, at a later minute than hour 23 after it: the minutes must not reorder them.
+        records = {records(1).Replace("|51:", "|59:"), records(0)}.Concat(records.Skip(2)).ToArray()
         File.WriteAllText(StationsPath & "KNYCtrend.txt", "KNYC trend" & vbLf & Join(records, "#") & vbLf)
-        Dim trend(,) As String = CType(Member(StartMain(), "strtrendData"), String(,))
+        Dim main As WindowsApplication1.Form1 = StartMain()
+        Dim trend(,) As String = CType(Member(main, "strtrendData"), String(,))
         For h As Integer = 0 To 23
             Assert.StartsWith("KNYC:15:" & h.ToString("00") & "|", trend(h, 0))
         Next
@@ -90,6 +93,19 @@ Public Class MainWindowTests
         Assert.Equal({"315", "315"}, {trend(0, 10), trend(23, 10)})
         ' Humidity from 39 ºF and a 21 ºF dew point.
         Assert.Equal("47", trend(0, 13))
+
+        ' A trailing "#" makes an empty 25th record, which is left out.
+        File.WriteAllText(StationsPath & "KNYCtrend.txt", "KNYC trend" & vbLf & Join(records, "#") & "#" & vbLf)
+        main.trendData()
+        trend = CType(Member(main, "strtrendData"), String(,))
+        Assert.StartsWith("KNYC:15:23|", trend(23, 0))
+        ' Twenty hours, 23 back to 4: the last of them, hour 4, fills the four rows left.
+        File.WriteAllText(StationsPath & "KNYCtrend.txt", "KNYC trend" & vbLf & Join(records.Take(20).ToArray(), "#") & vbLf)
+        main.trendData()
+        trend = CType(Member(main, "strtrendData"), String(,))
+        For h As Integer = 0 To 23
+            Assert.StartsWith("KNYC:15:" & Math.Max(h, 4).ToString("00") & "|", trend(h, 0))
+        Next
     End Sub
 
     <Fact>
@@ -108,19 +124,24 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub UpdateDownloadsEveryStationAndRedraws()
-        NewDataFile("KNYC;New York|KBOS;Boston")
+        ' Twelve stations, more than the menu shows.
+        Dim others() As String = Enumerable.Range(3, 10).Select(Function(i) "K" & i.ToString("000")).ToArray()
+        NewDataFile("KNYC;New York|KBOS;Boston|" & Join(others, "|"))
         Dim files As New Dictionary(Of String, Byte()) From {
             {"/decoded/KNYC.TXT", Text.Encoding.ASCII.GetBytes(Report(NewYork, 50, "29.80", 1009))},
-            {"/trend/KNYC.TREND", Text.Encoding.ASCII.GetBytes(Trend("KNYC", 50, "29.80", 1009))},
-            {"/decoded/KBOS.TXT", Text.Encoding.ASCII.GetBytes(Report(Boston, 45, "29.70", 1006))},
-            {"/trend/KBOS.TREND", Text.Encoding.ASCII.GetBytes(Trend("KBOS", 45, "29.70", 1006))}}
+            {"/trend/KNYC.TREND", Text.Encoding.ASCII.GetBytes(Trend("KNYC", 50, "29.80", 1009))}}
+        For Each code As String In {"KBOS"}.Concat(others)
+            files.Add("/decoded/" & code & ".TXT", Text.Encoding.ASCII.GetBytes(Report(Boston, 45, "29.70", 1006)))
+            files.Add("/trend/" & code & ".TREND", Text.Encoding.ASCII.GetBytes(Trend(code, 45, "29.70", 1006)))
+        Next
         Using server As New WebServer(files)
             Store.placedata(40000, server.Address & "/decoded|" & server.Address & "/trend", DataFile)
             Dim main As WindowsApplication1.Form1 = StartMain()
             Assert.Contains("Please select 'Update'", Control(Of Label)(main, "Label4").Text)
             Assert.Empty(Dismissing(Sub() Choose(main, "Update")))
-            For Each name As String In {"KNYC.txt", "KNYCtrend.txt", "KBOS.txt", "KBOStrend.txt"}
-                Assert.True(File.Exists(StationsPath & name), name)
+            For Each code As String In {"KNYC", "KBOS"}.Concat(others)
+                Assert.True(File.Exists(StationsPath & code & ".txt"), code)
+                Assert.True(File.Exists(StationsPath & code & "trend.txt"), code)
             Next
             Assert.StartsWith(NewYork, Control(Of Label)(main, "Label2").Text)
             Assert.Equal({29.8F, 50}, Readings(main).Take(2))
@@ -132,6 +153,16 @@ Public Class MainWindowTests
         NewDataFile("")
         Dim main As WindowsApplication1.Form1 = StartMain()
         Assert.Equal({"No station to update"}, Dismissing(Sub() Choose(main, "Update")))
+    End Sub
+
+    <Fact>
+    Public Sub UpdateFromAnAddressThatIsNotAWebAddressSaysSoEachTime()
+        NewDataFile("KNYC;New York")
+        Store.placedata(40000, "maps.example/decoded|maps.example/trend", DataFile)
+        Dim main As WindowsApplication1.Form1 = StartMain()
+        For run As Integer = 1 To 2
+            Assert.Equal(2, Dismissing(Sub() Choose(main, "Update")).Count)
+        Next
     End Sub
 
     <Fact>

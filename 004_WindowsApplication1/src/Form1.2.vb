@@ -44,7 +44,7 @@ Partial Public Class Form1
         path = Application.StartupPath
 
         Module1.programpath = path
-        If Mid(path, Len(path) - 1, 1) <> "\" Then path = path & "\"
+        If Mid(path, Len(path), 1) <> "\" Then path = path & "\"
         'remove \bin\debug
         fnd = InStr(1, path, "pcwm\")
         path = Mid(path, 1, fnd + 4)

@@ -95,6 +95,7 @@ Partial Public Class Form1
         tmpBrush = New Drawing2D.LinearGradientBrush(scaleRect, Color.FromArgb(50, 50, 50), Color.FromArgb(155, 155, 155), 225)
         oGrafico.FillEllipse(tmpBrush, centerScaleX, centerScaleY, pboxdiameter, pboxdiameter)
 
+        tmpBrush.Dispose()
         tmpBrush = New Drawing2D.LinearGradientBrush(scaleRect, Color.FromArgb(250, 250, 250), Color.FromArgb(255, 255, 255), 225)
         ' Insets 2 pixels on every side so the next disc stays concentric.
         pboxdiameter = pboxdiameter - 4
@@ -191,7 +192,9 @@ Partial Public Class Form1
                 FillStartPoint = startAngle
             End If
 
-            oGrafico.FillPie(New SolidBrush(instFillColor), centerScaleX, centerScaleY, pboxdiameter, pboxdiameter, startAngle, dataDiff)
+            Using wedgeBrush As New SolidBrush(instFillColor)
+                oGrafico.FillPie(wedgeBrush, centerScaleX, centerScaleY, pboxdiameter, pboxdiameter, startAngle, dataDiff)
+            End Using
 
             y = Val(strtrendData(r, drawSelectedRange))
 
@@ -199,6 +202,7 @@ Partial Public Class Form1
 
         ' This darker disc covers all but the outer 2 pixels of the wedges, so the trend shows
         ' only as a thin coloured ring.
+        tmpBrush.Dispose()
         tmpBrush = New Drawing2D.LinearGradientBrush(scaleRect, Color.FromArgb(50, 50, 50), Color.FromArgb(155, 155, 155), 225)
         pboxdiameter = pboxdiameter - 4
         centerScaleY = centerScaleY + 2
@@ -259,6 +263,8 @@ Partial Public Class Form1
             ' number at that index. numberPosX, numberPosY, shiftNumberY, shiftX and shiftY
             ' therefore need scaleNumbers + 2 entries.
             For i = 1 To scaleNumbers(drawSelectedRange)
+                ' The pen of the step before is released; the last one is released after the loop.
+                If i > 1 Then oPen.Dispose()
                 oPen = New Pen(Color.White, namePos)
                 DrawTics(oGrafico, radius, radius1, centerPosX, centerPosY, drawAngle)
                 numberPosition(radius3, drawAngle, centerPosX, centerPosY)
@@ -454,9 +460,9 @@ Partial Public Class Form1
         If instrumentnumber = 3 And gustpoint <> 2000 Then
             unitDeg = 0.8
             ' One pointer is drawn per whole unit from just above the current speed up to the
-            ' gust, building a band. A gust at or below the speed draws nothing. Speed 12.4 and
-            ' gust 18 give pointers at 13 through 18.
-            startPo = pointerpos(3) + 1
+            ' gust, building a band. A gust at or below the speed draws nothing. Speed 12.4 or 12.5
+            ' and gust 18 give pointers at 13 through 18.
+            startPo = Int(pointerpos(3)) + 1
             endPo = gustpoint
             If endPo > scaleRangeHi(drawSelectedRange) Then endPo = scaleRangeHi(drawSelectedRange)
             If endPo < scaleRangeLo(drawSelectedRange) Then endPo = scaleRangeLo(drawSelectedRange)
@@ -531,6 +537,7 @@ Partial Public Class Form1
         numbSize = Nothing
         'creates the material to draw the text
         oBrush = New System.Drawing.SolidBrush(Color.Yellow)
+        oBrush.Dispose()
         oBrush = New System.Drawing.SolidBrush(Color.AntiqueWhite)
 
         numbSize = anyPic.MeasureString(instname, oFont)
@@ -545,6 +552,7 @@ Partial Public Class Form1
 
         size = Int(PictureBox1.Width / 90)
         If size < 3 Then size = 3
+        oFont.Dispose()
         oFont = New System.Drawing.Font("Arial", size)
         numbSize = anyPic.MeasureString(name, oFont)
 
@@ -556,6 +564,7 @@ Partial Public Class Form1
         anyPic.DrawString(name, oFont, oBrush, x, y)
 
         If instrumentnumber <> 4 Then
+            oBrush.Dispose()
             oBrush = New System.Drawing.SolidBrush(Color.LightGray)
             x = (pboxwidth / 2 * 0.82) + ofset
             y = pboxwidth * 0.86
@@ -567,6 +576,7 @@ Partial Public Class Form1
             anyPic.FillRectangle(oBrush, x, y, wd, ht)
             ' A reading of 2000 or an empty string is shown as 0.
             If value = "2000" Or value = "" Then value = 0
+            oBrush.Dispose()
             oBrush = New System.Drawing.SolidBrush(Color.Black)
             numbSize = anyPic.MeasureString(value, oFont)
 

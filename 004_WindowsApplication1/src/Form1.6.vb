@@ -229,8 +229,8 @@ Partial Public Class Form1
             dummy1 = FormatDateTime(cyclehour, DateFormat.ShortTime)
             hourint = Val(dummy1)
             ' CStr of a Date at exactly midnight prints only the date. Val of the short-time text
-            ' keeps just the hour digits, and when they read 0, "00:00" is appended.
-            If hourint = 0 Then
+            ' keeps just the hour digits, and when they read 0 with no minutes, "00:00" is appended.
+            If hourint = 0 And cyclehour.Minute = 0 Then
                 localtimestr = CStr(cyclehour) & " 00:00"
             End If
 

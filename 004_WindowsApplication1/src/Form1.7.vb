@@ -88,11 +88,12 @@ Partial Public Class Form1
         lngCount = 0
 
 
-        ' Each '#' piece is one hourly record and fills one of the 24 rows in column 0.
+        ' Each '#' piece is one hourly record and fills one of the 24 rows in column 0. Rows past
+        ' the last record repeat it, and pieces past the 24th are left out.
         aryData = Split(strData1, lngr3)
 
-        For sngLat = 0 To UBound(aryData)
-            strtrendData(sngLat, 0) = aryData(sngLat)
+        For sngLat = 0 To 23
+            strtrendData(sngLat, 0) = aryData(Math.Min(sngLat, UBound(aryData)))
         Next
         Erase aryData
 
@@ -123,7 +124,8 @@ Partial Public Class Form1
                 End If
 
 
-                ' The secondary key is the text between the first '|' and the next ':'.
+                ' The secondary key is the text between the first '|' and the next ':', and orders
+                ' records of the same hour only.
                 tmphr1 = InStr(1, strtrendData(sngLat, 0), lngr4)
                 pos2 = InStr(tmphr1, strtrendData(sngLat, 0), lngr2)
                 tmpstr = Mid(strtrendData(sngLat, 0), tmphr1 + 1, pos2 - (tmphr1 + 1))
@@ -140,7 +142,7 @@ Partial Public Class Form1
                     strtrendData(sngLat, 0) = strtrendData(lngCount, 0)
                     strtrendData(lngCount, 0) = templinestring
 
-                ElseIf (Val(sngValue) < Val(tmpstr)) Then
+                ElseIf (Val(hr2) = Val(hr1)) And (Val(sngValue) < Val(tmpstr)) Then
 
                     templinestring = strtrendData(sngLat, 0)
                     strtrendData(sngLat, 0) = strtrendData(lngCount, 0)
@@ -310,7 +312,7 @@ Partial Public Class Form1
             If strtrendData(lngCount, 7) = "" Or strtrendData(lngCount, 5) = "" Then
                 strtrendData(lngCount, 13) = ""
             Else
-                If IsNumeric(strtrendData(lngCount, 7)) = False And IsNumeric(strtrendData(lngCount, 5)) = False Then
+                If IsNumeric(strtrendData(lngCount, 7)) = False Or IsNumeric(strtrendData(lngCount, 5)) = False Then
                     strtrendData(lngCount, 13) = ""
                 Else
                     ' If column 7 is above column 5, the humidity is blanked.
@@ -444,6 +446,9 @@ Partial Public Class Form1
 
         form1Grafico.DrawImage(bitMapa, New Point(0, 0))
         sBrush.Dispose()
+        form1Grafico.Dispose()
+        oGrafico.Dispose()
+        bitMapa.Dispose()
 
         ' The font size is one hundredth of the picture width with a minimum of 3, so 800 pixels
         ' gives size 8.

@@ -89,6 +89,7 @@ Partial Public Class Form1
             yrangefile = yrangefile / 10
         End If
         yreducer = boxheight / yrangefile
+        blackbrush.Dispose()
         blackbrush = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(50, 50, 50))
         blackline = New System.Drawing.Pen(System.Drawing.Color.FromArgb(150, 150, 150), 1)
         For graphticks = 0 To yrangefile
@@ -135,10 +136,12 @@ Partial Public Class Form1
         ' entries.
         For plusy = 0 To 22
             xpos2 = xpos + ypos2
+            blackbrush.Dispose()
             blackbrush = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(trendred(plusy), trendgreen(plusy), trendblue(plusy)))
             oGrafico.FillRectangle(blackbrush, xpos, ypos, ypos2, 3)
             xpos = xpos2
         Next
+        blackbrush.Dispose()
         blackbrush = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(50, 50, 50))
         xpos = (xoffset + bashingup + ofset) + widthobox / 2
         ypos = yoffset - (widthobox / 6.76)
@@ -224,6 +227,7 @@ Partial Public Class Form1
                         End If
                     End If
                 End If
+                blackline.Dispose()
                 blackline = New System.Drawing.Pen(System.Drawing.Color.FromArgb(50, 50, 50), 2)
                 ' Temperature segments are drawn only when both ends lie strictly between
                 ' bottomscale and topscale; other instruments are drawn unclipped.
@@ -243,6 +247,9 @@ Partial Public Class Form1
             strlocation = "Not Registered"
             oGrafico.DrawString(strlocation, New Font("Verdana", 72, FontStyle.Bold), New SolidBrush(Color.FromArgb(150, 255, 255, 255)), xpos, ypos)
         End If
+        blackline.Dispose()
+        blackbrush.Dispose()
+        fontname.Dispose()
     End Sub
 #End Region
 
@@ -281,11 +288,11 @@ Partial Public Class Form1
         Label1.Left = 20
         Label1.Text = "Downloading "
         System.Windows.Forms.Application.DoEvents()
-        ' Eleven slots, 0 to 10: more than 11 '|'-separated entries would run past the end of
-        ' filesname.
+        ' One slot for each '|'-separated entry.
         Dim filesname() As String = New String(10) {}
         Dim array1() As String
         array1 = Split(stationinfo, "|")
+        ReDim filesname(UBound(array1))
         Dim tp As Integer = 0
         Dim contador As Integer
         For contador = 0 To UBound(array1)
@@ -309,8 +316,9 @@ Partial Public Class Form1
         For contador1 = 0 To tp - 1
             path = stationspath & Mid(filesname(contador1), 1, 4) & ".txt"
             URI = URLpresent & "/" & Mid(filesname(contador1), 1, 4) & ".TXT"
-            request = WebRequest.Create(URI)
+            ' An address that is not a web address fails here and is reported like a failed download.
             Try
+                request = WebRequest.Create(URI)
                 response = request.GetResponse()
                 lengthoffile = response.ContentLength
                 reader1 = response.GetResponseStream()
@@ -331,6 +339,9 @@ Partial Public Class Form1
                 response.Close()
                 number = 0
             Catch ex As Exception
+                ' A failed read or write leaves neither the file nor the connection open.
+                If fs1 IsNot Nothing Then fs1.Close()
+                If response IsNot Nothing Then response.Close()
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             End Try
@@ -339,8 +350,9 @@ Partial Public Class Form1
             Label1.Text = "Downloading " + filesname(contador1)
             path = stationspath & Mid(filesname(contador1), 1, 4) & "trend.txt"
             URI = URLtrend & "/" & Mid(filesname(contador1), 1, 4) & ".TREND"
-            request = WebRequest.Create(URI)
+            ' An address that is not a web address fails here and is reported like a failed download.
             Try
+                request = WebRequest.Create(URI)
                 response = request.GetResponse()
                 lengthoffile = response.ContentLength
                 reader1 = response.GetResponseStream()
@@ -357,6 +369,9 @@ Partial Public Class Form1
                 response.Close()
                 number = 0
             Catch ex As Exception
+                ' A failed read or write leaves neither the file nor the connection open.
+                If fs1 IsNot Nothing Then fs1.Close()
+                If response IsNot Nothing Then response.Close()
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             pbProgreso.Value = pbProgreso.Value + increasepbar
