@@ -1,5 +1,4 @@
 using System;
-using System.Collections.Generic;
 using System.ComponentModel;
 using System.Diagnostics;
 using System.Drawing;
@@ -13,23 +12,11 @@ namespace foldrs {
     public class Form6 : Form {
         private IContainer components;
 
-        /// <summary>
-        /// Shared across all instances; each new form adds a weak reference here, so the list never
-        /// keeps a closed form alive.
-        /// </summary>
-        private static List<WeakReference> __ENCList = new List<WeakReference>();
-
         [DebuggerNonUserCode()]
         public Form6() {
             // Load is wired before InitializeComponent so the textboxes are filled from the
             // settings file each time the form loads.
             this.Load += new EventHandler(this.Form6_Load);
-            List<WeakReference> obj = Form6.__ENCList;
-            // Constructors on different threads may add at once, so access to the shared list is
-            // locked.
-            lock (obj) {
-                Form6.__ENCList.Add(new WeakReference(this));
-            }
             this.InitializeComponent();
         }
 
@@ -56,65 +43,40 @@ namespace foldrs {
             this.Label3 = new Label();
             this.SuspendLayout();
             this.Label1.AutoSize = true;
-            Label expr_CA = this.Label1;
-            Point nLocation = new Point(7, 9);
-            expr_CA.Location = nLocation;
+            this.Label1.Location = new Point(7, 9);
             this.Label1.Name = "Label1";
-            Label expr_F4 = this.Label1;
-            Size nSize = new Size(378, 13);
-            expr_F4.Size = nSize;
+            this.Label1.Size = new Size(378, 13);
             this.Label1.TabIndex = 0;
             this.Label1.Text = "Maps: Folder where PC Weather Machine will file downloaded images of maps.";
-            TextBox expr_116 = this.TextBox1;
-            nLocation = new Point(7, 25);
-            expr_116.Location = nLocation;
+            this.TextBox1.Location = new Point(7, 25);
             this.TextBox1.Name = "TextBox1";
-            TextBox expr_13B = this.TextBox1;
-            nSize = new Size(435, 20);
-            expr_13B.Size = nSize;
+            this.TextBox1.Size = new Size(435, 20);
             this.TextBox1.TabIndex = 4;
-            TextBox expr_15F = this.TextBox3;
-            nLocation = new Point(7, 86);
-            expr_15F.Location = nLocation;
+            this.TextBox3.Location = new Point(7, 86);
             this.TextBox3.Name = "TextBox3";
-            TextBox expr_184 = this.TextBox3;
-            nSize = new Size(435, 20);
-            expr_184.Size = nSize;
+            this.TextBox3.Size = new Size(435, 20);
             this.TextBox3.TabIndex = 6;
-            Button expr_1A8 = this.Button1;
-            nLocation = new Point(25, 116);
-            expr_1A8.Location = nLocation;
+            this.Button1.Location = new Point(25, 116);
             this.Button1.Name = "Button1";
-            Button expr_1CD = this.Button1;
-            nSize = new Size(98, 27);
-            expr_1CD.Size = nSize;
+            this.Button1.Size = new Size(98, 27);
             this.Button1.TabIndex = 8;
             this.Button1.Text = "Cancel";
             this.Button1.UseVisualStyleBackColor = true;
-            Button expr_1FF = this.Button2;
-            nLocation = new Point(327, 116);
-            expr_1FF.Location = nLocation;
+            this.Button2.Location = new Point(327, 116);
             this.Button2.Name = "Button2";
-            Button expr_224 = this.Button2;
-            nSize = new Size(98, 27);
-            expr_224.Size = nSize;
+            this.Button2.Size = new Size(98, 27);
             this.Button2.TabIndex = 9;
             this.Button2.Text = "Save";
             this.Button2.UseVisualStyleBackColor = true;
             this.Label3.AutoSize = true;
-            Label expr_250 = this.Label3;
-            nLocation = new Point(7, 67);
-            expr_250.Location = nLocation;
+            this.Label3.Location = new Point(7, 67);
             this.Label3.Name = "Label3";
-            Label expr_275 = this.Label3;
-            nSize = new Size(372, 13);
-            expr_275.Size = nSize;
+            this.Label3.Size = new Size(372, 13);
             this.Label3.TabIndex = 2;
             this.Label3.Text = "Stations: Folder where PC Weather Machine will file downloaded station data.";
             this.AutoScaleDimensions = new SizeF(6f, 13f);
             this.AutoScaleMode = AutoScaleMode.Font;
-            nSize = new Size(450, 153);
-            this.ClientSize = nSize;
+            this.ClientSize = new Size(450, 153);
             this.Controls.Add(this.Button2);
             this.Controls.Add(this.Button1);
             this.Controls.Add(this.TextBox3);
@@ -211,8 +173,6 @@ namespace foldrs {
             }
         }
 
-        private string setuppath;
-
         private string mapspath;
 
         private string stationspath;
@@ -252,9 +212,9 @@ namespace foldrs {
             string path = Application.StartupPath + "\\translatenoaadata.jpg";
             string map = "";
             string stat = "";
-            string text = Conversions.ToString(rw.getdata(10000, path));
+            string text = rw.getdata(10000, path);
             // An empty result leaves both textboxes blank.
-            if (Operators.CompareString(text, "", false) != 0) {
+            if (text != "") {
                 // The stored form is "maps|stations". The maps folder comes first, matching the
                 // order Button2_Click writes.
                 string[] data = text.Split(new char[] { '|' });
@@ -274,9 +234,9 @@ namespace foldrs {
             string path = Application.StartupPath + "\\translatenoaadata.jpg";
             // A '|' typed inside either path would split the value in the wrong place when it is
             // read back.
-            string align = this.TextBox1.Text + "|" + this.TextBox3.Text;
+            string folders = this.TextBox1.Text + "|" + this.TextBox3.Text;
             // The form stays open after saving. Only Cancel closes it.
-            rw.placedata(10000, align, path);
+            rw.placedata(10000, folders, path);
         }
     }
 }
