@@ -10,17 +10,16 @@ Partial Public Class Form1
 
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim bit As Byte
-        Dim bit2 As Byte
-        Dim bit3 As Byte
+        Dim bluePart As Byte
+        Dim greenPart As Byte
         Dim statninfo(3) As String
         Dim daten As String
         Dim fnd As Integer
         Dim drive As String
 
         Dim redPart As Integer = 220
-        bit2 = 220
-        bit = 250
+        greenPart = 220
+        bluePart = 250
 
         ' Invariant culture makes number and date formatting below independent of the user's
         ' regional settings.
@@ -28,8 +27,6 @@ Partial Public Class Form1
         pbProgreso.Visible = False
         Label1.Visible = False
 
-
-        Dim newWidth As Integer = screenWidth * 0.7
 
         Me.Width = screenWidth * 0.7
         pbProgreso.Width = Me.Width / 2.3
@@ -53,18 +50,16 @@ Partial Public Class Form1
         drive = Mid(path, 1, 3)
 
         allok = True
-        BackColor = Color.FromArgb(redPart, bit2, bit)
+        BackColor = Color.FromArgb(redPart, greenPart, bluePart)
         ' Alpha 0 makes the picture box background fully transparent.
-        PictureBox1.BackColor = Color.FromArgb(0, redPart, bit2, bit)
+        PictureBox1.BackColor = Color.FromArgb(0, redPart, greenPart, bluePart)
         PictureBox1.Top = CInt(Me.Width / 20) + menuheight
 
         PictureBox1.Height = Me.ClientSize.Height - menuheight
         PictureBox1.Width = ClientSize.Width
         Label4.Width = PictureBox1.Width
         Dim rd As New data.readwrite
-        Dim daten2 As String
         Dim retstring As String
-        Dim retstring2 As String
         Dim txt() As String
         Dim cnt As Integer
         Dim fileexists As Boolean
@@ -103,11 +98,9 @@ Partial Public Class Form1
             System.IO.Directory.CreateDirectory(stationspath)
         End If
 
-        ' Record 100000 must hold at least 69 "|" fields: 23 red, then 23 green, then 23 blue.
-        ' Split replaces the ReDim array, so fewer fields make the indexing below fail.
+        ' Record 100000 must hold at least 69 "|" fields: 23 red, then 23 green, then 23 blue;
+        ' fewer fields make the indexing below fail.
         retstring = rd.getdata(100000, fullpath)
-        Erase txt
-        ReDim txt(65)
         txt = retstring.Split("|")
 
         For cnt = 0 To 22
