@@ -31,7 +31,7 @@ Partial Public Class Form1
         Dim startDeg As Single
         Dim anglerange As Integer
         Dim DegValue As Single
-        Dim diffangleDeg As Single
+        Dim minorTickWidth As Single
         Dim pointerWidth As Single
 
         Dim centerScaleX As Integer
@@ -48,9 +48,8 @@ Partial Public Class Form1
         Dim radiusmark As Single
         Dim posAngle As Double
         Dim oValue As String
-        Dim namePos As Single
-        Dim nameunitPos As Single
-        Dim boundaryAngle As Integer
+        Dim majorTickWidth As Single
+        Dim midTickWidth As Single
         Dim instunit As String
         Dim startPo As Integer
         Dim endPo As Integer
@@ -70,7 +69,6 @@ Partial Public Class Form1
         pboxwidth = pboxwidth - (pboxwidth / 88)
         ' Each dial takes a fifth of the picture box width, and dial n starts n fifths across.
         ofset = (ctrlPic.Width / 5) * instrumentnumber
-        pboxwidth = pboxwidth
         radius = (pboxwidth / 2) * 0.93
         radius1 = (pboxwidth / 2) * 0.75
         radius2 = (pboxwidth / 2) * 0.8
@@ -82,9 +80,6 @@ Partial Public Class Form1
 
         centerScaleX = ofset
         centerScaleY = 0
-
-        centerPosY = centerPosY
-        centerScaleY = centerScaleY
 
         'draw edged surround 
         posStartPoint = 1
@@ -117,9 +112,6 @@ Partial Public Class Form1
         If instrumentnumber = 3 And selectedrange(11) = "ON" Then drawSelectedRange = 11  'Wind speed
         If instrumentnumber = 3 And selectedrange(14) = "ON" Then drawSelectedRange = 14
         If instrumentnumber = 4 Then drawSelectedRange = 10                               'Wind direction
-        boundaryAngle = 0
-        boundaryAngle = ((360 - Val(scaleRange(drawSelectedRange))) / 2)
-        boundaryAngle = 90 + boundaryAngle
 
         y = 0
         instunit = ""
@@ -227,9 +219,9 @@ Partial Public Class Form1
                 star = False
             End If
 
-            namePos = 2.5
-            nameunitPos = 1.5
-            diffangleDeg = 1
+            majorTickWidth = 2.5
+            midTickWidth = 1.5
+            minorTickWidth = 1
             endPoint = 0
             startDeg = 0
 
@@ -265,7 +257,7 @@ Partial Public Class Form1
             For i = 1 To scaleNumbers(drawSelectedRange)
                 ' The pen of the step before is released; the last one is released after the loop.
                 If i > 1 Then oPen.Dispose()
-                oPen = New Pen(Color.White, namePos)
+                oPen = New Pen(Color.White, majorTickWidth)
                 DrawTics(oGrafico, radius, radius1, centerPosX, centerPosY, drawAngle)
                 numberPosition(radius3, drawAngle, centerPosX, centerPosY)
                 numberPosX(i) = PointX(3)
@@ -286,18 +278,18 @@ Partial Public Class Form1
                     shiftY(i) = System.Math.Abs(1 - ((drawAngle - 270) / 180))
                 End If
 
-                oPen.Width = diffangleDeg
+                oPen.Width = minorTickWidth
                 For angleDiff = 1 To 4
                     drawAngle = drawAngle + DegValue
                     If drawAngle > 360 Then drawAngle = drawAngle - 360
                     DrawTics(oGrafico, radius, radius3, centerPosX + ofsetX, centerPosY + ofsetY, drawAngle)
                 Next angleDiff
 
-                oPen.Width = nameunitPos
+                oPen.Width = midTickWidth
                 drawAngle = drawAngle + DegValue
                 DrawTics(oGrafico, radius, radius2, centerPosX + ofsetX, centerPosY + ofsetY, drawAngle)
 
-                oPen.Width = diffangleDeg
+                oPen.Width = minorTickWidth
                 For angleDiff = 1 To 4
                     drawAngle = drawAngle + DegValue
                     If drawAngle > 360 Then drawAngle = drawAngle - 360
@@ -307,7 +299,7 @@ Partial Public Class Form1
 
             Next i
 
-            oPen.Width = namePos
+            oPen.Width = majorTickWidth
             DrawTics(oGrafico, radius, radius1, centerPosX, centerPosY, drawAngle)
 
             numberPosition(radius3, drawAngle, centerPosX, centerPosY)
@@ -450,7 +442,7 @@ Partial Public Class Form1
             sameHeight = False
             posAngle = (startDeg - ((posAngle - startPoint) * ofsetEndpoint))
             If posAngle < 0.0001 Then posAngle = posAngle + 360
-            drawColor = CLng("16448250")
+            drawColor = 16448250
             drawPointer(oGrafico, centerPosX, centerPosY, radiuspointer, pointerWidth, unitDeg, rectSize, drawColor, posAngle, sameHeight)
         End If
 
@@ -472,7 +464,7 @@ Partial Public Class Form1
                 ' yval is Integer, so each gust angle is rounded to a whole degree.
                 yval = (startDeg - ((x - startPoint) * ofsetEndpoint))
                 If yval < 0.0001 Then yval = yval + 360
-                drawColor = CLng("16448250")
+                drawColor = 16448250
                 drawPointer(oGrafico, centerPosX, centerPosY, radiuspointer, pointerWidth, unitDeg, rectSize, drawColor, yval, sameHeight)
             Next x
         End If
@@ -503,7 +495,7 @@ Partial Public Class Form1
         End If
        
         If posAngle < 0.0001 Then posAngle = posAngle + 360
-        drawColor = CLng("16448250")
+        drawColor = 16448250
 
         ' A calm or missing wind speed shows no direction arrow. The ring, rose and labels are
         ' already drawn by now.
@@ -534,10 +526,7 @@ Partial Public Class Form1
         size = Int(PictureBox1.Width / 80)
         If size < 3 Then size = 3
         oFont = New System.Drawing.Font("Arial", size)
-        numbSize = Nothing
         'creates the material to draw the text
-        oBrush = New System.Drawing.SolidBrush(Color.Yellow)
-        oBrush.Dispose()
         oBrush = New System.Drawing.SolidBrush(Color.AntiqueWhite)
 
         numbSize = anyPic.MeasureString(instname, oFont)
