@@ -1,7 +1,7 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Form buttons procedures "
+#Region " Dial scale procedures "
 
 
     Private Sub DrawTics(ByVal anyPic As Object, ByVal radius1 As Single, ByVal radius2 As Single, _
@@ -107,9 +107,9 @@ Partial Public Class Form1
         Dim fontHit, fontWidth As Single
         Dim fontSize, selectedinstr As Integer
         Dim counter As Single
-        Dim vvv As Single
-        Dim yhefo As Font
-        Dim lll As Single
+        Dim labelValue As Single
+        Dim labelFont As Font
+        Dim slot As Single
         Dim InkBrush As SolidBrush
         Dim dataAnglex, dataAngley As Single
         Dim textX, textY As Integer
@@ -123,7 +123,7 @@ Partial Public Class Form1
             fontSize = fontSize - 1
         End If
         If fontSize < 3 Then fontSize = 3
-        yhefo = New Font("Arial", fontSize)
+        labelFont = New Font("Arial", fontSize)
         InkBrush = New SolidBrush(Drawing.Color.LightYellow)
         selectedinstr = 0
         ' Later tests overwrite earlier ones, so if ranges 8 and 9 are both ON, 8 wins. Any case
@@ -136,7 +136,7 @@ Partial Public Class Form1
         If instrumentnumber = 3 And selectedrange(11) = "ON" Then selectedinstr = 11
         If instrumentnumber = 3 And selectedrange(14) = "ON" Then selectedinstr = 14
         If instrumentnumber = 4 Then selectedinstr = 10
-        vvv = scaleRangeHi(selectedinstr)
+        labelValue = scaleRangeHi(selectedinstr)
         ' This is the value step between labels, e.g. hi 1050, lo 950 and 10 numbers give 10 per
         ' label.
         counter = (scaleRangeHi(selectedinstr) - scaleRangeLo(selectedinstr)) / scaleNumbers(selectedinstr)
@@ -154,74 +154,74 @@ Partial Public Class Form1
         ' slot 2 with the value one step below the maximum.
         If dataAnglex = dataAngley Then
             numMax = 2
-            vvv = vvv - counter  'erase last point
+            labelValue = labelValue - counter  'erase last point
         Else
             numMax = 1
         End If
         If instrumentnumber = 4 Then
-            vvv = 180
+            labelValue = 180
             numMax = 0
             ' Compass labels come from achar, whose slot 0 is empty and which ends at slot 8, so
-            ' scaleNumbers(10) must not exceed 8. vvv is not used on this path.
-            For lll = numMax To scaleNumbers(selectedinstr)
-                currentCharSize = anyPic.MeasureString(achar(lll), yhefo)
+            ' scaleNumbers(10) must not exceed 8. labelValue is not used on this path.
+            For slot = numMax To scaleNumbers(selectedinstr)
+                currentCharSize = anyPic.MeasureString(achar(slot), labelFont)
                 fontHit = currentCharSize.Height
                 fontWidth = currentCharSize.Width
                 ' shiftX and shiftY are fractions of the text size that move the anchor off the
                 ' slot point, e.g. 0.5 centres the text on it. numberPosX, numberPosY, shiftX and
                 ' shiftY must be filled up to slot scaleNumbers + 1.
-                textX = ofsetX + numberPosX(lll) - fontWidth * (shiftX(lll) * 1)
-                textY = ofsetY + numberPosY(lll) - fontHit * (shiftY(lll) * 1)
-                anyPic.DrawString(achar(lll), yhefo, InkBrush, textX, textY)
+                textX = ofsetX + numberPosX(slot) - fontWidth * shiftX(slot)
+                textY = ofsetY + numberPosY(slot) - fontHit * shiftY(slot)
+                anyPic.DrawString(achar(slot), labelFont, InkBrush, textX, textY)
             Next
         ElseIf instrumentnumber = 0 And instrumentref(selectedinstr) = "In" Then
-            For lll = numMax To scaleNumbers(selectedinstr) + 1
-                currentCharSize = anyPic.MeasureString(vvv, yhefo)
+            For slot = numMax To scaleNumbers(selectedinstr) + 1
+                currentCharSize = anyPic.MeasureString(labelValue, labelFont)
                 fontHit = currentCharSize.Height
                 fontWidth = currentCharSize.Width
-                textX = ofsetX + numberPosX(lll) - fontWidth * (shiftX(lll) * 1)
-                textY = ofsetY + numberPosY(lll) - fontHit * (shiftY(lll) * 1)
-                anyPic.DrawString(vvv, yhefo, InkBrush, textX, textY)
-                vvv = vvv - counter
+                textX = ofsetX + numberPosX(slot) - fontWidth * shiftX(slot)
+                textY = ofsetY + numberPosY(slot) - fontHit * shiftY(slot)
+                anyPic.DrawString(labelValue, labelFont, InkBrush, textX, textY)
+                labelValue = labelValue - counter
             Next
         ElseIf instrumentnumber = 0 And instrumentref(selectedinstr) = "hPa" Then
-            For lll = numMax To scaleNumbers(selectedinstr) + 1
-                currentCharSize = anyPic.MeasureString(vvv, yhefo)
+            For slot = numMax To scaleNumbers(selectedinstr) + 1
+                currentCharSize = anyPic.MeasureString(labelValue, labelFont)
                 fontHit = currentCharSize.Height
                 fontWidth = currentCharSize.Width
-                textX = ofsetX + numberPosX(lll) - fontWidth * (shiftX(lll) * 1)
-                textY = ofsetY + numberPosY(lll) - fontHit * (shiftY(lll) * 1)
-                anyPic.DrawString(vvv, yhefo, InkBrush, textX, textY)
-                vvv = vvv - counter
+                textX = ofsetX + numberPosX(slot) - fontWidth * shiftX(slot)
+                textY = ofsetY + numberPosY(slot) - fontHit * shiftY(slot)
+                anyPic.DrawString(labelValue, labelFont, InkBrush, textX, textY)
+                labelValue = labelValue - counter
             Next
         Else
-            For lll = numMax To scaleNumbers(selectedinstr) + 1
-                currentCharSize = anyPic.MeasureString(vvv, yhefo)
+            For slot = numMax To scaleNumbers(selectedinstr) + 1
+                currentCharSize = anyPic.MeasureString(labelValue, labelFont)
                 fontHit = currentCharSize.Height
                 fontWidth = currentCharSize.Width
-                textX = ofsetX + numberPosX(lll) - fontWidth * (shiftX(lll) * 1)
-                textY = ofsetY + numberPosY(lll) - fontHit * (shiftY(lll) * 1)
-                anyPic.DrawString(vvv, yhefo, InkBrush, textX, textY)
-                vvv = vvv - counter
+                textX = ofsetX + numberPosX(slot) - fontWidth * shiftX(slot)
+                textY = ofsetY + numberPosY(slot) - fontHit * shiftY(slot)
+                anyPic.DrawString(labelValue, labelFont, InkBrush, textX, textY)
+                labelValue = labelValue - counter
             Next
         End If
-        yhefo.Dispose()
+        labelFont.Dispose()
         InkBrush.Dispose()
     End Sub
     Private Sub drawminmax(ByVal anyPic As Object, ByVal centerX As Single, ByVal centerY As Single, _
     ByVal radiusout As Single, ByVal radiusin As Single, ByVal instPointColor As String, ByVal angle As Single)
-        Dim i, r, g, b As Integer
+        Dim alpha, r, g, b As Integer
         Dim dX, dY, angleX, ppi As Single
         Dim x0, y0, x1, y1 As Single
         ppi = 3.14159265
         r = Val(Mid$(instPointColor, 4, 3))
         g = Val(Mid$(instPointColor, 7, 3))
         b = Val(Mid$(instPointColor, 10, 3))
-        i = Val(Mid$(instPointColor, 1, 3))
+        alpha = Val(Mid$(instPointColor, 1, 3))
         ' The colour string is read as fixed three-digit fields: characters 1-3 alpha, 4-6 red,
         ' 7-9 green, 10-12 blue, so "255255000000" gives opaque yellow. A field that Val cannot
         ' read becomes 0, and Color.FromArgb throws for any field above 255.
-        oPen = New System.Drawing.Pen(Color.FromArgb(i, r, g, b), 2.5)
+        oPen = New System.Drawing.Pen(Color.FromArgb(alpha, r, g, b), 2.5)
         angleX = angle
         ' The small margin sends exactly 90, 180 or 270 to the lower quadrant; both quadrants give
         ' the same point there.
