@@ -8,21 +8,21 @@ Partial Public Class Form1
     Private Sub drawgraphs()
 
         Dim scales As Integer
-        Dim gap, bashingup, verticalmargin As Integer
+        Dim gap, leftmargin, verticalmargin As Integer
         Dim yreducer, yrangefile As Single
-        Dim xoffset, yoffset, offset2, offset3, stationnumber, topscale, bottomscale, timegap, timespacing As Integer
+        Dim xoffset, yoffset, offset2, offset3, gaugeslot, topscale, bottomscale, timegap, timespacing As Integer
         Dim blackline As Pen
         Dim blackbrush As SolidBrush
-        Dim fontname As Font
+        Dim labelfont As Font
         Dim hour1 As Single
-        Dim ypos2 As Single
+        Dim hourwidth As Single
         Dim boxheight, widthobox, graphticks As Single
         Dim labelwidth As Integer
-        Dim direction As String
+        Dim labeltext As String
         Dim winddirectionsboxlabels() As String = {"N", "NW", "W", "SW", "S", "SE", "E", "NE", "N"}
         Dim diffmove As Boolean
         Dim oldypos, newypos As Integer
-        Dim plusy As Integer
+        Dim column As Integer
         Dim xpos, ypos As Single
         Dim xpos2 As Single
         Dim xpos3 As Integer
@@ -33,7 +33,6 @@ Partial Public Class Form1
         ' this is 200 - 2.27, stored as 198 because the field is Integer.
         pboxwidth = PictureBox1.Width / 5
         pboxwidth = pboxwidth - pboxwidth / 88
-        pboxwidth = pboxwidth 'width of station picturebox
 
         xoffset = 0
         ' Top of the plot box: 1000 / 4.3 is stored as 233.
@@ -44,21 +43,21 @@ Partial Public Class Form1
         widthobox = PictureBox1.Width / 100
         widthobox = Math.Round(widthobox, 0)
         If widthobox < 5 Then widthobox = 5.0
-        fontname = New Font("Arial", widthobox - 2, FontStyle.Regular)
+        labelfont = New Font("Arial", widthobox - 2, FontStyle.Regular)
         ' Later checks override earlier ones, so if both flags of a pair are ON the second one
-        ' wins; with no match stationnumber stays 0.
-        If instrumentnumber = 0 And selectedrange(9) = "ON" Then stationnumber = 9
-        If instrumentnumber = 0 And selectedrange(8) = "ON" Then stationnumber = 8
-        If instrumentnumber = 1 And selectedrange(4) = "ON" Then stationnumber = 4
-        If instrumentnumber = 1 And selectedrange(5) = "ON" Then stationnumber = 5
-        If instrumentnumber = 2 Then stationnumber = 13
-        If instrumentnumber = 3 And selectedrange(11) = "ON" Then stationnumber = 11
-        If instrumentnumber = 3 And selectedrange(14) = "ON" Then stationnumber = 14
-        If instrumentnumber = 4 Then stationnumber = 10
+        ' wins; with no match gaugeslot stays 0.
+        If instrumentnumber = 0 And selectedrange(9) = "ON" Then gaugeslot = 9
+        If instrumentnumber = 0 And selectedrange(8) = "ON" Then gaugeslot = 8
+        If instrumentnumber = 1 And selectedrange(4) = "ON" Then gaugeslot = 4
+        If instrumentnumber = 1 And selectedrange(5) = "ON" Then gaugeslot = 5
+        If instrumentnumber = 2 Then gaugeslot = 13
+        If instrumentnumber = 3 And selectedrange(11) = "ON" Then gaugeslot = 11
+        If instrumentnumber = 3 And selectedrange(14) = "ON" Then gaugeslot = 14
+        If instrumentnumber = 4 Then gaugeslot = 10
 
 
-        topscale = scaleRangeHi(stationnumber)
-        bottomscale = scaleRangeLo(stationnumber)
+        topscale = scaleRangeHi(gaugeslot)
+        bottomscale = scaleRangeLo(gaugeslot)
 
 
         timegap = 45
@@ -68,14 +67,14 @@ Partial Public Class Form1
         boxheight = boxheight * 0.88 - yoffset
 
         gap = 0
-        bashingup = pboxwidth / 6.76
+        leftmargin = pboxwidth / 6.76
 
-        verticalmargin = bashingup / 2
+        verticalmargin = leftmargin / 2
 
         timespacing = pboxwidth / 5.6333
 
         blackbrush = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(250, 250, 250))
-        oGrafico.FillRectangle(blackbrush, xoffset + bashingup + ofset, yoffset, widthobox, boxheight)
+        oGrafico.FillRectangle(blackbrush, xoffset + leftmargin + ofset, yoffset, widthobox, boxheight)
 
         ypos = yoffset
         diffmove = False
@@ -85,7 +84,7 @@ Partial Public Class Form1
         ' otherwise. Example: top 110, bottom 30 in a non-"In" unit gives 8 ticks and 9 grid
         ' lines, and yreducer is the pixel height of one tick.
         yrangefile = topscale - bottomscale
-        If instrumentref(stationnumber) <> "In" Then
+        If instrumentref(gaugeslot) <> "In" Then
             yrangefile = yrangefile / 10
         End If
         yreducer = boxheight / yrangefile
@@ -103,55 +102,55 @@ Partial Public Class Form1
                     .LineAlignment = StringAlignment.Center
                 End With
                 If instrumentnumber <> 4 And instrumentnumber <> 0 Then
-                    oGrafico.DrawString(scales, fontname, blackbrush, xpos, ypos, drawstring) 'temperature ie values
-                Else : If instrumentnumber = 0 And instrumentref(stationnumber) = "In" Then 'pressure values higher resolution
-                        oGrafico.DrawString(Str(Val(scales)), fontname, blackbrush, xpos, ypos, drawstring)
-                    Else : If instrumentnumber = 0 And instrumentref(stationnumber) = "hPa" Then 'pressure values higher resolution
-                            oGrafico.DrawString(scales, fontname, blackbrush, xpos, ypos, drawstring)
+                    oGrafico.DrawString(scales, labelfont, blackbrush, xpos, ypos, drawstring) 'temperature ie values
+                Else : If instrumentnumber = 0 And instrumentref(gaugeslot) = "In" Then 'pressure values higher resolution
+                        oGrafico.DrawString(Str(Val(scales)), labelfont, blackbrush, xpos, ypos, drawstring)
+                    Else : If instrumentnumber = 0 And instrumentref(gaugeslot) = "hPa" Then 'pressure values higher resolution
+                            oGrafico.DrawString(scales, labelfont, blackbrush, xpos, ypos, drawstring)
                         Else 'wind
                             ' For wind the tick count indexes winddirectionsboxlabels, which has 9
                             ' entries, so the wind range must give at most 8 ticks.
-                            oGrafico.DrawString(winddirectionsboxlabels(graphticks), fontname, blackbrush, xpos, ypos, drawstring)
+                            oGrafico.DrawString(winddirectionsboxlabels(graphticks), labelfont, blackbrush, xpos, ypos, drawstring)
                         End If
                     End If
                 End If
             End Using
             '
-            If instrumentnumber = 0 And instrumentref(stationnumber) = "In" Then 'pressure values higher resolution
+            If instrumentnumber = 0 And instrumentref(gaugeslot) = "In" Then 'pressure values higher resolution
                 ' The step matches the tick size, so each label equals the value at its line.
                 scales = scales - 1
             Else : scales = scales - 10
             End If
-            xpos = xoffset + bashingup + ofset
+            xpos = xoffset + leftmargin + ofset
             oGrafico.DrawLine(blackline, xpos, ypos, xpos + widthobox, ypos)
             '
         Next
         ' Width of one hour column: 23 columns span the box, so the 24 samples at indices 0 to 23
         ' fall on its edges and inner lines. Example: widthobox 160 gives columns of about 6.96
         ' pixels.
-        ypos2 = (widthobox / 23)
+        hourwidth = (widthobox / 23)
         ypos = yoffset - 3.5 'temperature trend marker
-        xpos = xoffset + bashingup + ofset
+        xpos = xoffset + leftmargin + ofset
         ' One coloured bar per column, so trendred, trendgreen and trendblue need at least 23
         ' entries.
-        For plusy = 0 To 22
-            xpos2 = xpos + ypos2
+        For column = 0 To 22
+            xpos2 = xpos + hourwidth
             blackbrush.Dispose()
-            blackbrush = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(trendred(plusy), trendgreen(plusy), trendblue(plusy)))
-            oGrafico.FillRectangle(blackbrush, xpos, ypos, ypos2, 3)
+            blackbrush = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(trendred(column), trendgreen(column), trendblue(column)))
+            oGrafico.FillRectangle(blackbrush, xpos, ypos, hourwidth, 3)
             xpos = xpos2
         Next
         blackbrush.Dispose()
         blackbrush = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(50, 50, 50))
-        xpos = (xoffset + bashingup + ofset) + widthobox / 2
+        xpos = (xoffset + leftmargin + ofset) + widthobox / 2
         ypos = yoffset - (widthobox / 6.76)
-        direction = "Local Time"
+        labeltext = "Local Time"
         Using drawstring As New StringFormat
             With drawstring
                 .Alignment = StringAlignment.Center
                 .LineAlignment = StringAlignment.Center
             End With
-            oGrafico.DrawString(direction, fontname, blackbrush, xpos, ypos, drawstring) 'local time
+            oGrafico.DrawString(labeltext, labelfont, blackbrush, xpos, ypos, drawstring) 'local time
         End Using
 
         ' Hours start one after localhour, wrapped into 0-23. With localhour 10, hour1 is 11 and
@@ -161,12 +160,12 @@ Partial Public Class Form1
         For offset2 = 0 To 23
             ' Str adds a leading space for positive numbers, and the comparisons below read the
             ' text back as a number; the sum is at most 46, so one subtraction of 24 is enough.
-            direction = Str(hour1 + offset2)
-            If direction > 23 Then direction = direction - 24
-            If direction < 0 Then direction = direction + 24
+            labeltext = Str(hour1 + offset2)
+            If labeltext > 23 Then labeltext = labeltext - 24
+            If labeltext < 0 Then labeltext = labeltext + 24
             ' Removes the leading space that Str put in front of the number.
-            direction = Trim(direction)
-            xpos = verticalmargin + ofset + ypos2 * offset2 + timespacing / 3 + ypos2 / 2
+            labeltext = Trim(labeltext)
+            xpos = verticalmargin + ofset + hourwidth * offset2 + timespacing / 3 + hourwidth / 2
             ypos = (yoffset * 0.95)
             ' diffmove starts False, so labels go only on odd offsets, every second hour, and
             ' those hours also get a taller tick line starting at 0.97 of yoffset.
@@ -176,14 +175,14 @@ Partial Public Class Form1
                         .Alignment = StringAlignment.Center
                         .LineAlignment = StringAlignment.Center
                     End With
-                    oGrafico.DrawString(direction, fontname, blackbrush, xpos, ypos, drawstring2) '45 degrees
+                    oGrafico.DrawString(labeltext, labelfont, blackbrush, xpos, ypos, drawstring2) '45 degrees
                 End Using
                 newypos = (yoffset * 0.97)
                 diffmove = False
             Else : newypos = yoffset
                 diffmove = True
             End If
-            xpos = (xoffset + bashingup + ofset) + ypos2 * offset2
+            xpos = (xoffset + leftmargin + ofset) + hourwidth * offset2
             '
             oGrafico.DrawLine(blackline, xpos, newypos, xpos, yoffset + boxheight)
         Next
@@ -191,39 +190,39 @@ Partial Public Class Form1
 
             ' A segment joins hour offset3-1 to offset3 and is skipped when either sample is an
             ' empty string, which leaves a gap in the line.
-            If strtrendData(offset3 - 1, stationnumber) <> "" And strtrendData(offset3, stationnumber) <> "" Then
-                xpos3 = xoffset + bashingup + ofset + ypos2 * (offset3 - 1)
+            If strtrendData(offset3 - 1, gaugeslot) <> "" And strtrendData(offset3, gaugeslot) <> "" Then
+                xpos3 = xoffset + leftmargin + ofset + hourwidth * (offset3 - 1)
                 If instrumentnumber <> 4 And instrumentnumber <> 0 Then
                     ' Non-"In" values: the rounded distance from bottomscale, divided by 10 to get
                     ' ticks, times yreducer, measured up from the bottom of the box. Example:
                     ' value 72, bottom 30, yreducer 20 gives 42 / 10 * 20 = 84 pixels above the
                     ' bottom.
-                    oldypos = yoffset + (boxheight - Math.Round(Val(strtrendData(offset3 - 1, stationnumber)) - bottomscale) / 10 * yreducer)
-                Else : If instrumentnumber = 0 And instrumentref(stationnumber) = "In" Then 'pressure values higher resolution
+                    oldypos = yoffset + (boxheight - Math.Round(Val(strtrendData(offset3 - 1, gaugeslot)) - bottomscale) / 10 * yreducer)
+                Else : If instrumentnumber = 0 And instrumentref(gaugeslot) = "In" Then 'pressure values higher resolution
                         ' hour1 is reused here as scratch, which only works because the hour
                         ' labels are already drawn. "In" values use one tick per unit, so there is
                         ' no division by 10 and no rounding.
-                        hour1 = Val(strtrendData(offset3 - 1, stationnumber)) - bottomscale
+                        hour1 = Val(strtrendData(offset3 - 1, gaugeslot)) - bottomscale
                         oldypos = yoffset + boxheight - (hour1 * yreducer)
-                    Else : If instrumentnumber = 0 And instrumentref(stationnumber) = "hPa" Then 'pressure values higher resolution 
-                            oldypos = yoffset + (boxheight - Math.Round(Val(strtrendData(offset3 - 1, stationnumber)) - bottomscale) / 10 * yreducer)
+                    Else : If instrumentnumber = 0 And instrumentref(gaugeslot) = "hPa" Then 'pressure values higher resolution 
+                            oldypos = yoffset + (boxheight - Math.Round(Val(strtrendData(offset3 - 1, gaugeslot)) - bottomscale) / 10 * yreducer)
                         Else 'wind
                             ' Wind text is divided by 4.5 before the offset, so one tick spans 45
                             ' raw units; 180 with a bottom of 0 lands 4 ticks up.
-                            oldypos = yoffset + (boxheight - Math.Round(Val(strtrendData(offset3 - 1, stationnumber) / 4.5) - bottomscale) / 10 * yreducer)
+                            oldypos = yoffset + (boxheight - Math.Round(Val(strtrendData(offset3 - 1, gaugeslot) / 4.5) - bottomscale) / 10 * yreducer)
                         End If
                     End If
                 End If
-                xpos = xoffset + bashingup + ofset + ypos2 * offset3
+                xpos = xoffset + leftmargin + ofset + hourwidth * offset3
                 If instrumentnumber <> 4 And instrumentnumber <> 0 Then
-                    ypos = yoffset + (boxheight - Math.Round(Val(strtrendData(offset3, stationnumber)) - bottomscale) / 10 * yreducer)
-                Else : If instrumentnumber = 0 And instrumentref(stationnumber) = "In" Then 'pressure values higher resolution
-                        hour1 = Val(strtrendData(offset3, stationnumber)) - bottomscale
+                    ypos = yoffset + (boxheight - Math.Round(Val(strtrendData(offset3, gaugeslot)) - bottomscale) / 10 * yreducer)
+                Else : If instrumentnumber = 0 And instrumentref(gaugeslot) = "In" Then 'pressure values higher resolution
+                        hour1 = Val(strtrendData(offset3, gaugeslot)) - bottomscale
                         ypos = yoffset + (boxheight - (hour1 * yreducer))
-                    Else : If instrumentnumber = 0 And instrumentref(stationnumber) = "hPa" Then 'pressure values higher resolution
-                            ypos = yoffset + (boxheight - Math.Round(Val(strtrendData(offset3, stationnumber)) - bottomscale) / 10 * yreducer)
+                    Else : If instrumentnumber = 0 And instrumentref(gaugeslot) = "hPa" Then 'pressure values higher resolution
+                            ypos = yoffset + (boxheight - Math.Round(Val(strtrendData(offset3, gaugeslot)) - bottomscale) / 10 * yreducer)
                         Else 'wind
-                            ypos = yoffset + (boxheight - Math.Round(Val(strtrendData(offset3, stationnumber) / 4.5) - bottomscale) / 10 * yreducer)
+                            ypos = yoffset + (boxheight - Math.Round(Val(strtrendData(offset3, gaugeslot) / 4.5) - bottomscale) / 10 * yreducer)
                         End If
                     End If
                 End If
@@ -231,7 +230,7 @@ Partial Public Class Form1
                 blackline = New System.Drawing.Pen(System.Drawing.Color.FromArgb(50, 50, 50), 2)
                 ' Temperature segments are drawn only when both ends lie strictly between
                 ' bottomscale and topscale; other instruments are drawn unclipped.
-                If instrumentnumber = 1 And Val(strtrendData(offset3 - 1, stationnumber)) < topscale And Val(strtrendData(offset3 - 1, stationnumber)) > bottomscale And Val(strtrendData(offset3, stationnumber)) < topscale And Val(strtrendData(offset3, stationnumber)) > bottomscale Then
+                If instrumentnumber = 1 And Val(strtrendData(offset3 - 1, gaugeslot)) < topscale And Val(strtrendData(offset3 - 1, gaugeslot)) > bottomscale And Val(strtrendData(offset3, gaugeslot)) < topscale And Val(strtrendData(offset3, gaugeslot)) > bottomscale Then
                     oGrafico.DrawLine(blackline, xpos3, oldypos, xpos, ypos)
                 End If
                 If instrumentnumber <> 1 Then
@@ -249,16 +248,16 @@ Partial Public Class Form1
         End If
         blackline.Dispose()
         blackbrush.Dispose()
-        fontname.Dispose()
+        labelfont.Dispose()
     End Sub
 #End Region
 
 #Region "Menu items"
     Private Sub UpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateToolStripMenuItem.Click
-        ' timer is the re-entry flag: DoEvents during the download lets clicks and ticks run, and
+        ' updating is the re-entry flag: DoEvents during the download lets clicks and ticks run, and
         ' this check stops a second update starting. Every exit path must set it back to False.
-        If timer = True Then Exit Sub
-        timer = True
+        If updating = True Then Exit Sub
+        updating = True
         updatestations()
     End Sub
 
@@ -268,7 +267,7 @@ Partial Public Class Form1
         ' Each entry is used by its first 4 characters, so anything shorter cannot hold a station.
         If Len(stationinfo) < 4 Then
             MessageBox.Show("No station to update", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            timer = False
+            updating = False
             Exit Sub
         End If
         pbProgreso.Width = Me.Width / 2.3
@@ -390,12 +389,12 @@ Partial Public Class Form1
         trendData()
         drawpcwm()
         ' Cleared last, so no other update can start until redrawing is done.
-        timer = False
+        updating = False
     End Sub
 
     Private Sub SiteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SiteToolStripMenuItem.Click
         ' Blocked while an update is running, as well as for users without allok.
-        If timer = True Then Exit Sub
+        If updating = True Then Exit Sub
         If allok = True Then
             Dim _sitesViewer As New SiteViewer.Form4
             _sitesViewer.ViewSites(fullpath, programpath)
@@ -478,7 +477,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MapsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MapsToolStripMenuItem.Click
-        If timer = True Then Exit Sub
+        If updating = True Then Exit Sub
         If allok = True Then
             Dim _mapViewer As New MpViwer.Form3
             _mapViewer.ViewMaps(fullpath, mapspath)
@@ -531,14 +530,14 @@ Partial Public Class Form1
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick 'this is for automatic updating
         ' A tick during a running update is dropped, and the interval is left unchanged.
-        If timer = True Then Exit Sub
+        If updating = True Then Exit Sub
         ' The first tick uses whatever interval was in effect before; from then on ticks come
         ' every 1,000,000 ms.
         Timer1.Interval = 1000000 'reset to 1000 seconds
         ' presentstation needs at least 4 characters; otherwise the tick only changes the
         ' interval.
         If Len(presentstation) > 3 Then
-            timer = True
+            updating = True
             updatestations()
         End If
     End Sub

@@ -2,7 +2,7 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim timer As Boolean = False
+    Dim updating As Boolean = False
     Dim path As String
     Dim URLpresent As String
     Dim URLtrend As String
