@@ -1,9 +1,5 @@
-Imports System.DateTime
-Imports System.TimeSpan
 Imports System.IO
 Imports data
-Imports regwm
-Imports System.Threading
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -14,10 +10,8 @@ Partial Public Class Form1
     ''' index 14.
     ''' </summary>
     Private Sub getfacedata()
-        Dim checkstr As String = ""
         Dim myreader As New readwrite
         Dim value As String = myreader.getdata(5000, fullpath)
-        Dim offsetdata(14, 6) As String
         Dim delims As String = "|"
         Dim datastrings() As String = Split(value, delims)
         Dim i, p As Integer
@@ -93,18 +87,18 @@ Partial Public Class Form1
         Dim endposn As Integer
 
         Dim datasubstring As String
-        Dim daystr, monthnoname, monthstr As String
+        Dim daystr, monthstr, yearstr As String
         Dim timeintsecs As Long
         Dim unit As Single
         Dim datestr As String
 
-        Dim oldAirPressure As Single
-        Dim oldRelTemperature As Single = 2000
-        Dim ipt_tmp1 As Single = 2000
-        Dim ipt_tmp2 As Single = 2000
+        Dim airPressure As Single
+        Dim relHumidity As Single = 2000
+        Dim airTemperature As Single = 2000
+        Dim dewPointTemperature As Single = 2000
         Dim checker As String
         Dim gust As Single
-        Dim existerror As Boolean
+        Dim fileexists As Boolean
         Dim datecode, datetimecode As System.DateTime
         Dim hourint, minint As Integer
         Dim checktime As Date
@@ -116,7 +110,7 @@ Partial Public Class Form1
         Dim weatherstring As String
         Dim windgustinMPH As Integer
         Dim cyclehour1 As String
-        Dim infared, infablue As Single
+        Dim windDirection, windSpeed As Single
         Dim timezonestr, localtimestr As String
         Dim stationname As String
         Dim pressure_int As Integer
@@ -129,18 +123,18 @@ Partial Public Class Form1
 
         ' 2000 is the "no value" marker throughout this routine. Conversions and scaling below
         ' skip it, so it reaches the pointers unchanged.
-        infablue = 2000
-        infared = 2000
-        oldAirPressure = 2000
+        windSpeed = 2000
+        windDirection = 2000
+        airPressure = 2000
         gust = 2000
-        existerror = False
+        fileexists = False
 
         ' VB treats a string compared with Nothing as equal to "", so an empty station skips the
         ' file check. checkstr then stays empty and the read ends at the empty-report check. The
         ' file name is the first four characters of presentstation plus ".txt".
         If presentstation <> Nothing Then
-            existerror = (File.Exists(stationspath + Mid(presentstation, 1, 4) + ".txt"))
-            If existerror = False Then
+            fileexists = (File.Exists(stationspath + Mid(presentstation, 1, 4) + ".txt"))
+            If fileexists = False Then
                 pleaseupdate = True
                 Exit Sub
             Else
@@ -148,7 +142,7 @@ Partial Public Class Form1
             End If
         End If
 
-        If existerror = False Then
+        If fileexists = False Then
 
         Else
             ' ASCII decoding turns every byte above 127 into "?", so a degree sign never appears
@@ -173,10 +167,10 @@ Partial Public Class Form1
             ' An empty, placeholder or under-10-character report leaves here, outside the pointer
             ' assignments. The pointers and strings keep whatever the previous read set.
             If checkstr = "" Or checkstr = "Click Update to download data for this station" Or Len(checkstr) < 10 Then
-                ipt_tmp1 = -1111
-                oldRelTemperature = -2
-                infablue = -2
-                oldAirPressure = 0
+                airTemperature = -1111
+                relHumidity = -2
+                windSpeed = -2
+                airPressure = 0
                 Exit Sub
             End If
             pressure_int = -100
@@ -211,13 +205,13 @@ Partial Public Class Form1
 
             ' Fields sit at fixed offsets after the first "/" of the date line, which must read "
             ' yyyy?MM?dd HHmm" from there. The year is at +2, month at +7, day at +10, hour at +13
-            ' and minutes at +15. monthstr takes the year and monthnoname the month.
-            monthstr = Mid(datestr, (InStr(1, datestr, "/", CompareMethod.Binary) + 2), 4)
-            monthnoname = Mid(datestr, (InStr(1, datestr, "/", CompareMethod.Binary) + 7), 2)
+            ' and minutes at +15.
+            yearstr = Mid(datestr, (InStr(1, datestr, "/", CompareMethod.Binary) + 2), 4)
+            monthstr = Mid(datestr, (InStr(1, datestr, "/", CompareMethod.Binary) + 7), 2)
             daystr = Mid(datestr, (InStr(1, datestr, "/", CompareMethod.Binary) + 10), 2)
             hourint = CInt(Mid(datestr, (InStr(1, datestr, "/", CompareMethod.Binary) + 13), 2))
             minint = CInt(Mid(datestr, (InStr(1, datestr, "/", CompareMethod.Binary) + 15), 2))
-            datecode = DateTime.ParseExact(CStr(daystr & "/" & CStr(monthnoname) & "/" & monthstr), "dd/MM/yyyy", System.Globalization.DateTimeFormatInfo.InvariantInfo)
+            datecode = DateTime.ParseExact(CStr(daystr & "/" & CStr(monthstr) & "/" & yearstr), "dd/MM/yyyy", System.Globalization.DateTimeFormatInfo.InvariantInfo)
             datetimecode = DateTime.Parse(CStr(datecode) & " " & CStr(hourint) & ":" & CStr(minint))
             checktime = DateTime.Parse(CStr(hourint) & ":" & CStr(minint))
             ' datetimecode is treated as UTC. Adding the offset gives the local observation time,
@@ -225,7 +219,6 @@ Partial Public Class Form1
             cyclehour = datetimecode.AddHours(offset)
             localhour = cyclehour.Hour
             localtimestr = CStr(cyclehour)
-            dummy1 = FormatDateTime(cyclehour, DateFormat.ShortTime)
             dummy1 = FormatDateTime(cyclehour, DateFormat.ShortTime)
             hourint = Val(dummy1)
             ' CStr of a Date at exactly midnight prints only the date. Val of the short-time text
@@ -237,7 +230,7 @@ Partial Public Class Form1
             ' With "n", DateDiff counts minutes, so timeintsecs holds minutes and is negative for
             ' a past observation. A report 2 hours old gives -120 and turns the label red.
             timeintsecs = DateDiff("n", Now, cyclehour, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
-            datestr = daystr & "-" & monthnoname & "-" & monthstr
+            datestr = daystr & "-" & monthstr & "-" & yearstr
 
             If timeintsecs < -100 Then
                 Label4.ForeColor = Color.Red
@@ -279,7 +272,7 @@ Partial Public Class Form1
                     windspeed_int = 2000
                 End If
             End If
-            infared = unit
+            windDirection = unit
 
             checker = "Wind:"
             startlen = Len(checker)
@@ -365,8 +358,8 @@ Partial Public Class Form1
             End If
 
             windgust_int = 2000
-            infablue = unit
-            If infablue <> 2000 Then
+            windSpeed = unit
+            If windSpeed <> 2000 Then
                 windgust_int = CInt(Str((Int(unit * 10) / 10)))
             End If
             If datasubstring = "" Then
@@ -445,7 +438,7 @@ Partial Public Class Form1
                 unit = Val(Mid(datasubstring, startposn, 5))
                 pressure_int = CInt(Str(unit))
             End If
-            ipt_tmp1 = unit
+            airTemperature = unit
 
             checker = "Dew Point:"
             startlen = Len(checker)
@@ -467,7 +460,7 @@ Partial Public Class Form1
                 unit = Val(Mid(datasubstring, startposn, 5))
                 airtemp_int = CInt(Str(unit))
             End If
-            ipt_tmp2 = unit
+            dewPointTemperature = unit
 
             checker = "Relative Humidity:"
             startlen = Len(checker)
@@ -487,7 +480,7 @@ Partial Public Class Form1
                 unit = Val(datasubstring)
                 rel_humidity_int = CInt(Str(unit))
             End If
-            oldRelTemperature = unit
+            relHumidity = unit
 
             checker = "Pressure (altimeter):"
             startlen = Len(checker)
@@ -544,7 +537,7 @@ Partial Public Class Form1
             If datasubstring <> "" Then
                 visability_int = CInt(Str(unit))
             End If
-            oldAirPressure = unit
+            airPressure = unit
 
             checker = "ob:"
             startlen = Len(checker)
@@ -583,13 +576,13 @@ Partial Public Class Form1
 
         ' Pointer slots are 0 for pressure, 1 for temperature, 2 for humidity, 3 for wind speed,
         ' and 4 for the scaled "(" value from the Wind line.
-        pointerpos(1) = ipt_tmp1
-        dewpoint = ipt_tmp2
+        pointerpos(1) = airTemperature
+        dewpoint = dewPointTemperature
         ' CInt rounds halves to the nearest even number. A gust of 2000 passes through as 2000.
         gustpoint = CInt(gust)
-        pointerpos(2) = oldRelTemperature
-        pointerpos(0) = oldAirPressure
-        pointerpos(4) = infared
+        pointerpos(2) = relHumidity
+        pointerpos(0) = airPressure
+        pointerpos(4) = windDirection
         If pointerpos(4) < 2000 Then
             ' Dividing by 4.5 makes 360 span 80 pointer units, shifted by 40 and wrapped past 80.
             ' So 90 gives 60, and 270 gives 100, then 20.
@@ -598,7 +591,7 @@ Partial Public Class Form1
                 pointerpos(4) = pointerpos(4) - 80
             End If
         End If
-        pointerpos(3) = infablue
+        pointerpos(3) = windSpeed
         strStation = stationname
         strWeather = timezonestr & weatherstring
 
