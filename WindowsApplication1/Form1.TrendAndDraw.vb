@@ -13,7 +13,6 @@ Partial Public Class Form1
 
         Dim lngCount As Integer
 
-        Dim tmptimehrint As Object
         Dim templinestring As String
 
         Dim tmpstr As String
@@ -50,11 +49,10 @@ Partial Public Class Form1
 
         Dim ubndaryData As Integer
 
-        Dim lngr As Char
-        Dim lngr2 As String
-        Dim lngr3 As String
-        Dim lngr4 As String
-        Dim stringlength As Integer
+        Dim lineFeed As Char
+        Dim fieldSeparator As String
+        Dim recordSeparator As String
+        Dim minuteSeparator As String
         Dim pos3 As Integer
         Dim pos2 As Integer
         Dim hr1 As String
@@ -65,16 +63,14 @@ Partial Public Class Form1
 
         ubndaryData = 0
 
-        lngr = Chr(10)
+        lineFeed = vbLf
 
-        lngr3 = "#"
-        lngr2 = ":"
-        lngr4 = "|"
+        recordSeparator = "#"
+        fieldSeparator = ":"
+        minuteSeparator = "|"
 
 
-        stringlength = Len(strData1)
-
-        aryData = Split(strData1, lngr)
+        aryData = Split(strData1, lineFeed)
 
         ubndaryData = UBound(aryData)
 
@@ -90,7 +86,7 @@ Partial Public Class Form1
 
         ' Each '#' piece is one hourly record and fills one of the 24 rows in column 0. Rows past
         ' the last record repeat it, and pieces past the 24th are left out.
-        aryData = Split(strData1, lngr3)
+        aryData = Split(strData1, recordSeparator)
 
         For sngLat = 0 To 23
             strtrendData(sngLat, 0) = aryData(Math.Min(sngLat, UBound(aryData)))
@@ -101,16 +97,16 @@ Partial Public Class Form1
             For lngCount = sngLat + 1 To 23
 
                 ' The hour is the text between the second ':' and the first '|' of a record.
-                tmphr1 = InStr(1, strtrendData(sngLat, 0), lngr2)
-                tmphr1 = InStr(tmphr1 + 1, strtrendData(sngLat, 0), lngr2)
-                pos3 = InStr(1, strtrendData(sngLat, 0), lngr4)
+                tmphr1 = InStr(1, strtrendData(sngLat, 0), fieldSeparator)
+                tmphr1 = InStr(tmphr1 + 1, strtrendData(sngLat, 0), fieldSeparator)
+                pos3 = InStr(1, strtrendData(sngLat, 0), minuteSeparator)
 
                 hr1 = Mid(strtrendData(sngLat, 0), tmphr1 + 1, pos3 - (tmphr1 + 1))
 
 
-                tmphr2 = InStr(1, strtrendData(lngCount, 0), lngr2)
-                tmphr2 = InStr(tmphr2 + 1, strtrendData(lngCount, 0), lngr2)
-                pos2 = InStr(1, strtrendData(lngCount, 0), lngr4)
+                tmphr2 = InStr(1, strtrendData(lngCount, 0), fieldSeparator)
+                tmphr2 = InStr(tmphr2 + 1, strtrendData(lngCount, 0), fieldSeparator)
+                pos2 = InStr(1, strtrendData(lngCount, 0), minuteSeparator)
 
                 hr2 = Mid(strtrendData(lngCount, 0), tmphr2 + 1, pos2 - (tmphr2 + 1))
 
@@ -126,12 +122,12 @@ Partial Public Class Form1
 
                 ' The secondary key is the text between the first '|' and the next ':', and orders
                 ' records of the same hour only.
-                tmphr1 = InStr(1, strtrendData(sngLat, 0), lngr4)
-                pos2 = InStr(tmphr1, strtrendData(sngLat, 0), lngr2)
+                tmphr1 = InStr(1, strtrendData(sngLat, 0), minuteSeparator)
+                pos2 = InStr(tmphr1, strtrendData(sngLat, 0), fieldSeparator)
                 tmpstr = Mid(strtrendData(sngLat, 0), tmphr1 + 1, pos2 - (tmphr1 + 1))
 
-                tmphr2 = InStr(1, strtrendData(lngCount, 0), lngr4)
-                pos3 = InStr(tmphr2, strtrendData(lngCount, 0), lngr2)
+                tmphr2 = InStr(1, strtrendData(lngCount, 0), minuteSeparator)
+                pos3 = InStr(tmphr2, strtrendData(lngCount, 0), fieldSeparator)
                 sngValue = Mid(strtrendData(lngCount, 0), tmphr2 + 1, pos3 - (tmphr2 + 1))
 
 
@@ -154,12 +150,10 @@ Partial Public Class Form1
             Next
         Next
 
-        tmptimehrint = 0
-        templinestring = 0
         ' Each sorted record is split on ':' into columns 1 and up.
         For lngCount = 0 To 23
             templinestring = strtrendData(lngCount, 0)
-            aryData = Split(templinestring, lngr2)
+            aryData = Split(templinestring, fieldSeparator)
             For sngLat = 0 To UBound(aryData)
                 strtrendData(lngCount, sngLat + 1) = aryData(sngLat)
             Next
@@ -378,30 +372,28 @@ Partial Public Class Form1
         Dim sBrush As System.Drawing.SolidBrush
         Dim ancho As Integer
         Dim alto As Integer
-        Dim Color_A As Integer
-        Dim Color_B As Integer
-        Dim Color_C As Integer
+        Dim redPart As Integer
+        Dim greenPart As Integer
+        Dim bluePart As Integer
 
-        Dim tmpstr As String
-        Dim ihil As Integer
+        Dim instrument As Integer
 
-        Color_A = 200
-        Color_B = 220
-        Color_C = 250
+        redPart = 200
+        greenPart = 220
+        bluePart = 250
         PictureBox1.Image = Nothing
 
-        Me.BackColor = Color.FromArgb(&HFF, Color_A, Color_B, Color_C)
+        Me.BackColor = Color.FromArgb(&HFF, redPart, greenPart, bluePart)
         ' DoEvents lets the color and size changes take effect before ClientSize is read below.
         Application.DoEvents()
         ' The form is kept at twice as wide as it is tall.
         Me.Height = (Me.Width / 2)
 
-        tmpstr = Label4.Text
         Label4.Text = ""
         Label4.Location = New Point(0, 25)
         Label4.Width = (Me.ClientSize.Width)
         Label4.Height = (Me.Width / 25)
-        Label4.BackColor = Color.FromArgb(Color_A, Color_B, Color_C)
+        Label4.BackColor = Color.FromArgb(redPart, greenPart, bluePart)
 
 
         PictureBox1.Top = (menuheight + (Me.Width / 25))
@@ -410,7 +402,7 @@ Partial Public Class Form1
 
 
         Application.DoEvents()
-        PictureBox1.BackColor = Color.FromArgb(&HFF, Color_A, Color_B, Color_C)
+        PictureBox1.BackColor = Color.FromArgb(&HFF, redPart, greenPart, bluePart)
         Dim form1Grafico As Graphics = PictureBox1.CreateGraphics()
 
         ancho = Int(PictureBox1.Width)
@@ -427,14 +419,14 @@ Partial Public Class Form1
 
         ' With an alpha of 0, this fill leaves the bitmap transparent, so the picture box back
         ' color shows through.
-        sBrush = New SolidBrush(Color.FromArgb(0, Color_A, Color_B, Color_C))
+        sBrush = New SolidBrush(Color.FromArgb(0, redPart, greenPart, bluePart))
 
         oGrafico.FillRectangle(sBrush, 0, 0, PictureBox1.Width, PictureBox1.Height)
 
         ' There are five instruments, numbered 0 to 4, and each index is handed over through
         ' instrumentnumber.
-        For ihil = 0 To 4
-            instrumentnumber = ihil
+        For instrument = 0 To 4
+            instrumentnumber = instrument
 
             drawface()
             drawgraphs()
