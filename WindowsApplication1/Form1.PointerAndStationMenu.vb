@@ -1,8 +1,4 @@
-Imports System.Text
-Imports System.net.NetworkInformation.NetworkInterface
 Imports System.IO
-Imports System.IO.Ports
-Imports System.Drawing.Drawing2D.GraphicsPath
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
@@ -527,7 +523,6 @@ Partial Public Class Form1
         stations = Split(stationholder, "|")
         ' gotstations is set even when the list is empty.
         gotstations = True
-        a = 0
         b = UBound(stations)
         a = 0
         If a <= b Then
@@ -650,7 +645,6 @@ Partial Public Class Form1
         Dim myFile As System.IO.StreamReader
         Dim i As Integer
         Dim fileExists As Boolean
-        Dim fowardslash As String = ""
         Dim basename As String
 
         ' presentstation must contain ';'. With none, InStr returns 0, Mid gets a length of -1
