@@ -37,16 +37,13 @@ Public Class Form3
 
     Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim screenHeight As Integer
-        Dim screenWidth As Integer
         screenHeight = My.Computer.Screen.Bounds.Height
-        screenWidth = My.Computer.Screen.Bounds.Width       'not currently used
 
         'set the maximum hight of the form at 70% of the screen hight
         If Me.Height > screenHeight * 0.7 Then
             ' For example, a 1080-pixel screen caps the form at 756.
             Me.Height = screenHeight * 0.7
         End If
-        Dim i As Integer = 0
         'dynamically create menu
         Dim menuoption1 As New System.Windows.Forms.ToolStripMenuItem()
         Dim menuoption2 As New System.Windows.Forms.ToolStripMenuItem()
@@ -334,8 +331,7 @@ Public Class Form3
 
 
         Invoke(New MethodInvoker(Sub() btnCancel.Enabled = True))
-        Dim asyncDownload As DownloadCompleteSafe = New DownloadCompleteSafe(AddressOf DownloadComplete)
-        Dim forceAbortCall As DownloadCompleteSafe
+        Dim downloadCompleteCall As DownloadCompleteSafe = New DownloadCompleteSafe(AddressOf DownloadComplete)
 
         ' Update-all always starts from the first map. lastmap keeps the map to return to
         ' afterwards.
@@ -365,7 +361,7 @@ Public Class Form3
                 ' not tried. As after a cancel, DownloadComplete then hides the panel, clears getall
                 ' and returns to the map the user was viewing.
                 finished = True
-                Invoke(asyncDownload, New Object() {True})
+                Invoke(downloadCompleteCall, New Object() {True})
 
                 Return
             End Try
@@ -431,11 +427,10 @@ Public Class Form3
             End Try
             If BackgroundWorker1.CancellationPending Then
                 File.Delete(whereToSave)
-                Invoke(asyncDownload, New Object() {True})
+                Invoke(downloadCompleteCall, New Object() {True})
                 Return
             End If
-            forceAbortCall = New DownloadCompleteSafe(AddressOf DownloadComplete)
-            Invoke(forceAbortCall, New Object() {False})
+            Invoke(downloadCompleteCall, New Object() {False})
             presentmap = presentmap + 1
         Loop Until presentmap >= NumberMaps Or getall = False
         ' Restores the map the user was viewing so Update acts on it again.
