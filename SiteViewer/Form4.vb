@@ -18,14 +18,12 @@ Public Class Form4
 
     Private Sub Form4_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim screen_height As Integer = My.Computer.Screen.Bounds.Height
-        Dim screen_width As Integer = My.Computer.Screen.Bounds.Width
         ' Caps the window at 70% of screen height; for example, a 1080-pixel screen gives at most
         ' 756.
         If Me.Height > (screen_height * 0.7) Then
             Me.Height = screen_height * 0.7
         End If
-        Dim i, j, x As Integer
-        i = 0
+        Dim x As Integer
         Dim site1mnu, site2mnu, site3mnu, site4mnu, site5mnu As New ToolStripMenuItem
         'with 5 sites even though no option to enter more sites, force max to 5 to save crashes, or must change enter menu
         ReDim siteAddress(4)
