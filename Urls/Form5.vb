@@ -16,18 +16,6 @@ Public Class Form5
         Me.Visible = True
     End Sub
 
-    Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox1.Enter
-
-    End Sub
-
-    Private Sub Label13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label13.Click
-
-    End Sub
-
-    Private Sub TextBox20_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox20.TextChanged
-
-    End Sub
-
     Private Sub Form5_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim getdata As New data.readwrite
         Dim readdata As String
@@ -91,7 +79,6 @@ Public Class Form5
 
         readdata = getdata.getdata(80000, fullpath)
         fieldseparator = "|"
-        temp = New String(4) {}
         temp = Split(readdata, fieldseparator)
 
         fieldseparator = ";"
@@ -132,7 +119,6 @@ Public Class Form5
 
         readdata = getdata.getdata(40000, fullpath)
         fieldseparator = "|"
-        temp = New String(1) {}
         temp = Split(readdata, fieldseparator)
         TextBox27.Text = temp(0).Trim
         ' With both boxes saved empty, or nothing stored yet, there is no "|" and the second box
