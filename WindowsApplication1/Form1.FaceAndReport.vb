@@ -88,7 +88,7 @@ Partial Public Class Form1
 
         Dim datasubstring As String
         Dim daystr, monthstr, yearstr As String
-        Dim timeintsecs As Long
+        Dim timeintmins As Long
         Dim unit As Single
         Dim datestr As String
 
@@ -103,12 +103,11 @@ Partial Public Class Form1
         Dim hourint, minint As Integer
         Dim checktime As Date
         Dim cyclehour As System.DateTime
-        Dim weaknow As String
-        Dim newhour, newmin As Integer
+        Dim linetext As String
+        Dim lineend, scanpos As Integer
         Dim myChar As Char
-        Dim dummy1 As Object
+        Dim shorttime As Object
         Dim weatherstring As String
-        Dim windgustinMPH As Integer
         Dim cyclehour1 As String
         Dim windDirection, windSpeed As Single
         Dim timezonestr, localtimestr As String
@@ -187,7 +186,7 @@ Partial Public Class Form1
             ' The first line, up to the first line feed, is the station name. Without a line feed
             ' the read ends here and no pointer changes.
             endposn = InStr(startposn, checkstr, myChar, CompareMethod.Binary)
-            newhour = endposn
+            lineend = endposn
             endposn = endposn - startposn
             If endposn < 1 Then
                 Exit Sub
@@ -195,13 +194,13 @@ Partial Public Class Form1
             checker = checker + Mid(checkstr, startposn, endposn)
             stationname = checker
             checker = "Date:"
-            startposn = newhour + 1
+            startposn = lineend + 1
             endposn = InStr(startposn, checkstr, myChar, CompareMethod.Binary)
-            newhour = endposn
+            lineend = endposn
             endposn = endposn - startposn
             datasubstring = Mid(checkstr, startposn, endposn)
             datestr = datasubstring
-            timeintsecs = 0
+            timeintmins = 0
 
             ' Fields sit at fixed offsets after the first "/" of the date line, which must read "
             ' yyyy?MM?dd HHmm" from there. The year is at +2, month at +7, day at +10, hour at +13
@@ -219,20 +218,20 @@ Partial Public Class Form1
             cyclehour = datetimecode.AddHours(offset)
             localhour = cyclehour.Hour
             localtimestr = CStr(cyclehour)
-            dummy1 = FormatDateTime(cyclehour, DateFormat.ShortTime)
-            hourint = Val(dummy1)
+            shorttime = FormatDateTime(cyclehour, DateFormat.ShortTime)
+            hourint = Val(shorttime)
             ' CStr of a Date at exactly midnight prints only the date. Val of the short-time text
             ' keeps just the hour digits, and when they read 0 with no minutes, "00:00" is appended.
             If hourint = 0 And cyclehour.Minute = 0 Then
                 localtimestr = CStr(cyclehour) & " 00:00"
             End If
 
-            ' With "n", DateDiff counts minutes, so timeintsecs holds minutes and is negative for
+            ' With "n", DateDiff counts minutes, so timeintmins is negative for
             ' a past observation. A report 2 hours old gives -120 and turns the label red.
-            timeintsecs = DateDiff("n", Now, cyclehour, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+            timeintmins = DateDiff("n", Now, cyclehour, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
             datestr = daystr & "-" & monthstr & "-" & yearstr
 
-            If timeintsecs < -100 Then
+            If timeintmins < -100 Then
                 Label4.ForeColor = Color.Red
                 Label4.BackColor = Color.White
             Else
@@ -301,9 +300,9 @@ Partial Public Class Form1
                 ' This scans 2 to 5 characters before "MPH" for a space, and the farthest one
                 ' found wins. For "at 12 MPH" the read starts at the space before "12", and Val
                 ' gives 12.
-                For newmin = startposn - 2 To startposn - 5 Step -1
-                    If Mid(datasubstring, newmin, 1) = " " Then
-                        endposn = newmin
+                For scanpos = startposn - 2 To startposn - 5 Step -1
+                    If Mid(datasubstring, scanpos, 1) = " " Then
+                        endposn = scanpos
                     End If
                 Next
                 startposn = endposn
@@ -316,18 +315,18 @@ Partial Public Class Form1
             startposn = InStr(1, checkstr, checker, vbBinaryCompare)
             If startposn = 0 Then
                 gust = 2000
-                weaknow = ""
+                linetext = ""
             Else
-                weaknow = Mid(checkstr, startposn, endposn)
+                linetext = Mid(checkstr, startposn, endposn)
                 startposn = startlen
             End If
-            If startposn > 0 And weaknow <> "" Then
+            If startposn > 0 And linetext <> "" Then
                 ' This reads the four characters just after "gusting to". Val skips spaces, so "
                 ' 25 " gives 25.
-                gust = Val(Mid(weaknow, startposn + 1, 4))
+                gust = Val(Mid(linetext, startposn + 1, 4))
             Else
                 gust = 2000
-                weaknow = ""
+                linetext = ""
             End If
 
             ' "Calm" anywhere in the report forces the speed to 0, overriding any figure read
@@ -353,10 +352,6 @@ Partial Public Class Form1
                 End If
             End If
 
-            If windgustinMPH < gust Then
-                windgustinMPH = gust
-            End If
-
             windgust_int = 2000
             windSpeed = unit
             If windSpeed <> 2000 Then
@@ -373,13 +368,13 @@ Partial Public Class Form1
                 startposn = startposn + startlen
                 endposn = InStr(startposn, checkstr, myChar, CompareMethod.Binary)
                 endposn = endposn - startposn
-                weaknow = Mid(checkstr, startposn, endposn)
-                If Microsoft.VisualBasic.Right(weaknow, 2) = ":0" Then
-                    weaknow = Microsoft.VisualBasic.Left(weaknow, Len(weaknow) - 2)
+                linetext = Mid(checkstr, startposn, endposn)
+                If Microsoft.VisualBasic.Right(linetext, 2) = ":0" Then
+                    linetext = Microsoft.VisualBasic.Left(linetext, Len(linetext) - 2)
                 End If
-                weatherstring = weatherstring & " - " & checker & " " & weaknow
+                weatherstring = weatherstring & " - " & checker & " " & linetext
             Else
-                weaknow = ""
+                linetext = ""
             End If
 
             checker = "Sky conditions:"
@@ -389,8 +384,8 @@ Partial Public Class Form1
                 startposn = startposn + startlen
                 endposn = InStr(startposn, checkstr, myChar, CompareMethod.Binary)
                 endposn = endposn - startposn
-                If weaknow <> "" Then
-                    weaknow = weaknow & "  - "
+                If linetext <> "" Then
+                    linetext = linetext & "  - "
                 End If
                 weatherstring = weatherstring & " - " & checker & " " & Mid(checkstr, startposn, endposn)
             End If
