@@ -6,7 +6,6 @@ Partial Public Class Form1
     Dim path As String
     Dim URLpresent As String
     Dim URLtrend As String
-    Dim pboxheight As Integer
     Dim pboxwidth As Integer
     Dim angle As Single
     Dim x As Integer
@@ -60,17 +59,13 @@ Partial Public Class Form1
     Dim oGrafico As Graphics
     Dim PointX(4) As Integer
     Dim PointY(4) As Integer
-    Dim the_brush As Brush
     Dim star As Boolean
-    Dim filename As String
     ''' <summary>
     ''' Read once from the primary screen when the form is built, so a later resolution change or a
     ''' move to another monitor is not seen.
     ''' </summary>
-    Dim screenHeight As Integer = My.Computer.Screen.Bounds.Height
     Dim screenWidth As Double = My.Computer.Screen.Bounds.Width
     Dim ofset As Integer
-    Dim state As String
     Dim menuheight As Integer = 25
     Dim loaded As Boolean = False
     Dim gotstations As Boolean
