@@ -2,13 +2,10 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Private Sub drawface()
-        Dim HeightPic As Integer
-        Dim widthPic As Integer
         Dim x As Integer
         Dim y As Integer
         Dim pboxdiameter As Integer
         Dim sameHeight As Boolean
-        Dim aryFillColors() As System.Drawing.Color
         Dim drawSelectedRange As Integer
         Dim HeightDiff As Double
         Dim Scalediff As Double
@@ -18,12 +15,10 @@ Partial Public Class Form1
         Dim drawRangeTotal As Integer
         Dim FillStartPoint As Integer
         Dim FillEndPoint As Integer
-        Dim aryFillColor As Integer
         Dim drawColor As Long
         Dim r As Integer
         Dim i As Integer
         Dim startAngle As Integer
-        Dim sweepAngle As Integer
         Dim dataDiff As Integer
         Dim endPoint As Single
         Dim ofsetEndpoint As Single
@@ -39,7 +34,6 @@ Partial Public Class Form1
         Dim scaleRect As Rectangle
         Dim posStartPoint As Single
         Dim tmpBrush As Drawing2D.LinearGradientBrush
-        Dim xval As Integer
         Dim yval As Integer
         Dim ctrlPic As PictureBox
         Dim instFillColor As Color
@@ -50,7 +44,6 @@ Partial Public Class Form1
         Dim oValue As String
         Dim majorTickWidth As Single
         Dim midTickWidth As Single
-        Dim instunit As String
         Dim startPo As Integer
         Dim endPo As Integer
         Dim rectSize As Single
@@ -61,8 +54,6 @@ Partial Public Class Form1
         ctrlPic = PictureBox1
         Height = Width / 2
 
-        HeightPic = ctrlPic.Height
-        widthPic = ctrlPic.Width
         pboxwidth = (ctrlPic.Width / 5)
         ' Leaves a small gap between dials. A 1000-pixel box gives 200, less 200/88, stored as
         ' 198.
@@ -98,9 +89,6 @@ Partial Public Class Form1
         centerScaleX = centerScaleX + 2
         oGrafico.FillEllipse(tmpBrush, centerScaleX, centerScaleY, pboxdiameter, pboxdiameter)
 
-        ReDim aryFillColors(5)
-        aryFillColor = 0
-        xval = 0
         drawSelectedRange = 0
         ' Later lines win, so when both units are ON the second one listed is used. With none ON
         ' the range index stays 0.
@@ -114,7 +102,6 @@ Partial Public Class Form1
         If instrumentnumber = 4 Then drawSelectedRange = 10                               'Wind direction
 
         y = 0
-        instunit = ""
         'Get range min max etc values
         drawRangeTotal = 0
 
@@ -148,10 +135,8 @@ Partial Public Class Form1
         If instrumentnumber = 4 Then drawStartAngle = -90
 
         startAngle = 0
-        sweepAngle = 0
         dataDiff = 0
         FillStartPoint = 0
-        aryFillColor = 0
         ' Each pass fills the wedge between reading r and reading r+1, so strtrendData needs rows
         ' 0 to 23 and the three trend colour arrays need entries 0 to 22. A negative sweep fills
         ' counter-clockwise.
