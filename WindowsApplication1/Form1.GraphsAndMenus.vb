@@ -277,7 +277,6 @@ Partial Public Class Form1
         pbProgreso.Visible = True
         Dim movex As Integer
         Dim movey As Integer
-        Dim number, lengthoffile As Long
         Dim increasepbar As Double
         movex = (PictureBox1.Width - pbProgreso.Width) * 0.9
         movey = 30
@@ -288,14 +287,14 @@ Partial Public Class Form1
         Label1.Text = "Downloading "
         System.Windows.Forms.Application.DoEvents()
         ' One slot for each '|'-separated entry.
-        Dim filesname() As String = New String(10) {}
+        Dim filesname() As String
         Dim array1() As String
         array1 = Split(stationinfo, "|")
         ReDim filesname(UBound(array1))
         Dim tp As Integer = 0
         Dim contador As Integer
         For contador = 0 To UBound(array1)
-            filesname(tp) = CStr(array1(contador))
+            filesname(tp) = array1(contador)
             tp = tp + 1
         Next
         ' Two files per station. Example: 3 stations give Int(100 / 6) = 16 per file, 96 in all;
@@ -319,7 +318,6 @@ Partial Public Class Form1
             Try
                 request = WebRequest.Create(URI)
                 response = request.GetResponse()
-                lengthoffile = response.ContentLength
                 reader1 = response.GetResponseStream()
                 ' FileMode.Create truncates any earlier copy of the file before the new bytes
                 ' arrive.
@@ -329,14 +327,12 @@ Partial Public Class Form1
                     ' Read returns 0 only at end of stream; writing that final zero-length block
                     ' changes nothing.
                     bytesRead = reader1.Read(Buffer, 0, 1024)
-                    number = number + bytesRead
                     fs1.Write(Buffer, 0, CType(bytesRead, Integer))
                     System.Windows.Forms.Application.DoEvents()
                 Loop While bytesRead <> 0
                 reader1.Close()
                 fs1.Close()
                 response.Close()
-                number = 0
             Catch ex As Exception
                 ' A failed read or write leaves neither the file nor the connection open.
                 If fs1 IsNot Nothing Then fs1.Close()
@@ -353,20 +349,17 @@ Partial Public Class Form1
             Try
                 request = WebRequest.Create(URI)
                 response = request.GetResponse()
-                lengthoffile = response.ContentLength
                 reader1 = response.GetResponseStream()
                 fs1 = New FileStream(path, FileMode.Create, FileAccess.Write, FileShare.None)
                 System.Windows.Forms.Application.DoEvents()
                 Do
                     bytesRead = reader1.Read(Buffer, 0, 1024)
-                    number = number + bytesRead
                     fs1.Write(Buffer, 0, CType(bytesRead, Integer))
                     System.Windows.Forms.Application.DoEvents()
                 Loop While bytesRead <> 0
                 reader1.Close()
                 fs1.Close()
                 response.Close()
-                number = 0
             Catch ex As Exception
                 ' A failed read or write leaves neither the file nor the connection open.
                 If fs1 IsNot Nothing Then fs1.Close()
