@@ -181,7 +181,7 @@ Partial Public Class Form1
             visability_int = -100
 
             startposn = 1
-            myChar = Chr(10)
+            myChar = vbLf
             checker = ""
             ' The first line, up to the first line feed, is the station name. Without a line feed
             ' the read ends here and no pointer changes.
